@@ -6,8 +6,9 @@ create table glbranches (
   brandesc varchar(60)
 );
 
+-- sunitcode is a double: the screen selects the unit by Val(code), a Double.
 create table glsalesunits (
-  sunitcode int not null primary key,
+  sunitcode double not null primary key,
   sunitdesc varchar(60), sunitprefix varchar(10), sunitbrief varchar(20),
   address varchar(200), ntnno varchar(30), gstno varchar(30), srbno varchar(30),
   telno varchar(40), emailid varchar(60), mobileno varchar(40), city varchar(40), country varchar(40),

@@ -156,7 +156,6 @@ InsertUpdt:
                 Dim mdCostRate As Double = 0.0
                 Dim mCostAmt As Double = 0.0
                 mdCostRate = GetCostRate(Val(brancode.Text), mItemCode, vochtype.Text, vochno.Text)
-                mtranno = Val(DataGridView1.Rows.Item(mRowCnt).Cells(0).Value)
                 LinkVocType = ""
                 mtranno = mtranno + 1
                 SQL = SQL & "Insert Into ictran" & sYearTag & "(brancode,vochtype,vochno,tranno,"

@@ -174,7 +174,7 @@ Partial Public Class OEUpdtSLS
                         ' amount, discount, tax, net and the totals keep the values they had for
                         ' the previous rate.
                         If Val(DataGridView1.CurrentRow.Cells("rate").Value) < 0 Then
-                            mErrMessage = "Negative Rate is not allowed!"
+                            txtMessage.Text = "Negative Rate is not allowed!"
                             DataGridView1.CurrentCell.Selected = True
                             Beep()
                             Exit Sub

@@ -6,7 +6,8 @@ Imports System.IO
 ''' </summary>
 Public Module Screen
     Private ReadOnly mAnswers As New Queue(Of Action(Of Form))
-    Private WithEvents mTimer As New Timer With {.Interval = 50}
+    Private WithEvents mTimer As New Timer With {.Interval = 50, .Enabled = True}
+    Private mWaited As Integer
     Public Seen As New List(Of String)
 
     ''' <summary>
@@ -35,7 +36,6 @@ Public Module Screen
     ''' </summary>
     Public Sub Answer(ByVal aAnswer As Action(Of Form))
         mAnswers.Enqueue(aAnswer)
-        mTimer.Start()
     End Sub
 
     Public Sub AnswerButton(ByVal sButton As String)
@@ -60,13 +60,17 @@ Public Module Screen
     End Function
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
-        If f Is Nothing OrElse mAnswers.Count = 0 Then Exit Sub
-        If f.Tag IsNot Nothing Then Exit Sub
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.Tag Is Nothing)
+        If f Is Nothing Then mWaited = 0 : Exit Sub
+        If mAnswers.Count = 0 Then
+            ' A window that the test did not expect is closed after a while, so the run goes on.
+            mWaited += 1
+            If mWaited > 60 Then Seen.Add("unexpected: " & MessageText(f)) : f.Close()
+            Exit Sub
+        End If
         f.Tag = "answered"
         Seen.Add(MessageText(f))
         mAnswers.Dequeue()(f)
-        If mAnswers.Count = 0 Then mTimer.Stop()
     End Sub
 
     ''' <summary>
