@@ -142,7 +142,7 @@ Public Class OEFindDCs
             .HeaderText = "VendorId"
             .ValueType = GetType(String)
             .Name = "VendorId"
-            .DataPropertyName = "VendorId"
+            .DataPropertyName = "CustomerId"
             .Width = 80
             .Frozen = False
             .Resizable = DataGridViewTriState.True
@@ -156,7 +156,7 @@ Public Class OEFindDCs
             .HeaderText = "VendorName"
             .ValueType = GetType(String)
             .Name = "VendorName"
-            .DataPropertyName = "VendorName"
+            .DataPropertyName = "CustomerName"
             .Width = 200
             .Frozen = False
             .Resizable = DataGridViewTriState.True

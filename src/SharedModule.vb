@@ -44,31 +44,28 @@ Public Module SharedModule
     ''' "limit N" at the end, or is dropped inside a subquery, where MariaDB refuses a limit.
     ''' </summary>
     Public Function ToMariaDB(ByVal sQuery As String) As String
-        sQuery = Regex.Replace(sQuery, "\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase)
-        sQuery = Regex.Replace(sQuery, "\bconvert\s*\(\s*varchar\s*\(\s*8\s*\)\s*,\s*([\w.]+)\s*,\s*112\s*\)", "date_format($1,'%Y%m%d')", RegexOptions.IgnoreCase)
+        Dim sOut As New Text.StringBuilder
         Dim sLimit As String = ""
-        Dim m As Match = Regex.Match(sQuery, "\bselect\s+top\s+(\d+)\s+", RegexOptions.IgnoreCase)
-        While m.Success
-            If ParenDepth(sQuery, m.Index) = 0 Then sLimit = m.Groups(1).Value
-            sQuery = sQuery.Remove(m.Index, m.Length).Insert(m.Index, "select ")
-            m = Regex.Match(sQuery, "\bselect\s+top\s+(\d+)\s+", RegexOptions.IgnoreCase)
-        End While
+        Dim nDepth As Integer = 0
+        ' Quoted text is left as it stands.
+        For Each sPart As String In Regex.Split(sQuery, "('(?:[^']|'')*')")
+            If sPart.StartsWith("'") Then sOut.Append(sPart) : Continue For
+            sPart = Regex.Replace(sPart, "\bisnull\s*\(", "ifnull(", RegexOptions.IgnoreCase)
+            sPart = Regex.Replace(sPart, "\bconvert\s*\(\s*varchar\s*\(\s*8\s*\)\s*,\s*([\w.]+)\s*,\s*112\s*\)", "date_format($1,'%Y%m%d')", RegexOptions.IgnoreCase)
+            Dim nAt As Integer = 0
+            For Each m As Match In Regex.Matches(sPart, "\(|\)|\bselect\s+top\s+(\d+)\s+", RegexOptions.IgnoreCase)
+                sOut.Append(sPart, nAt, m.Index - nAt)
+                nAt = m.Index + m.Length
+                If m.Value = "(" Then nDepth += 1 : sOut.Append(m.Value) : Continue For
+                If m.Value = ")" Then nDepth -= 1 : sOut.Append(m.Value) : Continue For
+                If nDepth = 0 Then sLimit = m.Groups(1).Value
+                sOut.Append("select ")
+            Next
+            sOut.Append(sPart.Substring(nAt))
+        Next
+        sQuery = sOut.ToString()
         If sLimit <> "" Then sQuery = sQuery.TrimEnd(" "c, ";"c) & " limit " & sLimit
         Return sQuery
-    End Function
-
-    ' How many brackets are open at a position, leaving out what stands inside quoted text.
-    Private Function ParenDepth(ByVal sQuery As String, ByVal nPos As Integer) As Integer
-        Dim nDepth As Integer = 0
-        Dim bQuoted As Boolean = False
-        For i As Integer = 0 To nPos - 1
-            Select Case sQuery(i)
-                Case "'"c : bQuoted = Not bQuoted
-                Case "("c : If Not bQuoted Then nDepth += 1
-                Case ")"c : If Not bQuoted Then nDepth -= 1
-            End Select
-        Next
-        Return nDepth
     End Function
 
     ' A command on a new connection of the client that dsnCompType names; values go in as @p0, @p1...

@@ -82,4 +82,28 @@ Public Class SaveTests
             Assert.Equal(500.0, Val(f.DataGridView1.Rows(0).Cells("amount").Value))
         End Using
     End Sub
+    <Fact>
+    Public Sub InvoicesAreNumberedByPrefixAndYear()
+        Using f As OEUpdtSLS = OpenScreen()
+            f.cmdNew.PerformClick()
+            f.sunitdesc.SelectedIndex = 1
+            EntryTests.TypeCustomer(f, "C002")
+            f.BAdd1.PerformClick()
+            EntryTests.TypeCell(f, 0, "itemcode", "102")
+            f.cmdSav.PerformClick()
+            Assert.Equal("AH26-00002", f.vochno.Text)
+            Assert.Equal("OW27-00001", ChckOEVno(1, "SLS", "27", "OW"))
+            Assert.Equal("OW26-00001", ChckOEVno(2, "SLS", "26", "OW"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CostIsTheAverageOfTheBranchReceiptsElseThePurchasePrice()
+        OpenScreen().Dispose()
+        Assert.Equal(200.0, GetCostRate(1, 101, "SLS", "OW26-00009"))
+        exec_sql(dsnCompType, dsnCompStr, "insert into ictran(brancode,vochtype,vochno,tranno,itemcode,qty,amount,stcktran,drcrsign,iscancel) values(1,'GRN','GRN26-00002',1,101,120,27600,1,1,0),(1,'GRN','GRN26-00003',1,101,500,1,1,1,1)")
+        Assert.Equal(210.0, GetCostRate(1, 101, "SLS", "OW26-00009"))
+        Assert.Equal(200.0, GetCostRate(1, 101, "GRN", "GRN26-00002"))
+        Assert.Equal(90.0, GetCostRate(2, 102, "SLS", "OW26-00009"))
+    End Sub
 End Class

@@ -1,0 +1,56 @@
+Public Class PickDCTests
+    Private Shared Sub Tick(ByVal aDCs() As String)
+        Answer(Sub(d)
+                   Dim fd As OEFindDCs = CType(d, OEFindDCs)
+                   For Each r As DataGridViewRow In fd.FindGrid.Rows
+                       If aDCs.Contains(CStr(r.Cells("DCNumber").Value)) Then
+                           fd.FindGrid.CurrentCell = r.Cells("Selected")
+                           r.Cells("Selected").Value = 1
+                       End If
+                   Next
+                   fd.FindNow.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TwoTickedChallansFillTheInvoiceWithTheirOpenLines()
+        Using f As OEUpdtSLS = OpenScreen()
+            f.cmdNew.PerformClick()
+            Dim aCustomers() As String = {}
+            Answer(Sub(d)
+                       Dim fd As OEFindDCs = CType(d, OEFindDCs)
+                       aCustomers = fd.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("VendorId").Value & " " & r.Cells("VendorName").Value)).ToArray()
+                       fd.FindGrid.CurrentCell = fd.FindGrid.Rows(0).Cells("Selected")
+                       fd.FindGrid.Rows(0).Cells("Selected").Value = 1
+                       fd.FindGrid.CurrentCell = fd.FindGrid.Rows(1).Cells("Selected")
+                       fd.FindGrid.Rows(1).Cells("Selected").Value = 1
+                       fd.FindNow.PerformClick()
+                   End Sub)
+            AnswerButton("Yes")
+            f.pickDC.PerformClick()
+            Assert.Equal({"C001 Ali Traders", "C001 Ali Traders"}, aCustomers)
+            Assert.Equal({"C001", "Ali Traders", "PO-778"}, {f.corrcode.Text, f.prtyname.Text, f.refno.Text})
+            ' DC26-00001 sent 24, of which OW26-00001 invoiced 12; DC26-00002 sent 12.
+            Assert.Equal({"DC26-00001 101 12 245 5 17", "DC26-00002 101 12 245 5 17"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value) & " " & Val(r.Cells("rate").Value) & " " & Val(r.Cells("discpct").Value) & " " & Val(r.Cells("staxpct").Value))).ToArray())
+            Assert.False(f.BAdd1.Enabled Or f.BDel1.Enabled Or f.DataGridView1.Columns("h_itemcode").Visible)
+            Assert.True(f.DataGridView1.Columns("itemcode").ReadOnly)
+            ' Picking with nothing ticked gives item entry back.
+            Tick({})
+            f.pickDC.PerformClick()
+            Assert.True(f.BAdd1.Enabled And f.DataGridView1.Columns("h_itemcode").Visible)
+            Assert.False(f.DataGridView1.Columns("itemcode").ReadOnly)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AChallanInvoicedInFullIsNotOfferedAgain()
+        Using f As OEUpdtSLS = OpenScreen()
+            exec_sql(dsnCompType, dsnCompStr, "update ictran set qty=24 where vochno='OW26-00001'")
+            f.cmdNew.PerformClick()
+            Tick({"DC26-00001", "DC26-00002"})
+            AnswerButton("Yes")
+            f.pickDC.PerformClick()
+            Assert.Equal({"DC26-00002"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value)).ToArray())
+        End Using
+    End Sub
+End Class
