@@ -35,7 +35,6 @@ Public Module SharedModule
         sReportLimitDays = Val(s("sReportLimitDays")) : sSalesPers = Val(s("sSalesPers")) : sSperCode = s("sSperCode")
         scompnameprint = s("scompnameprint") : sCompaddr = s("sCompaddr") : sComptelno = s("sComptelno")
         sCompUrl = s("sCompUrl") : sCompemailid = s("sCompemailid") : sCompgstno = s("sCompgstno") : sCompntnno = s("sCompntnno")
-        sLinkDoc = ""
     End Sub
 
     ''' <summary>

@@ -1,7 +1,8 @@
 Public Class PickDCTests
-    Private Shared Sub Tick(ByVal aDCs() As String)
+    Private Shared Sub Tick(ByVal aDCs() As String, Optional ByVal aSeen As Action(Of OEFindDCs) = Nothing)
         Answer(Sub(d)
                    Dim fd As OEFindDCs = CType(d, OEFindDCs)
+                   If aSeen IsNot Nothing Then aSeen(fd)
                    For Each r As DataGridViewRow In fd.FindGrid.Rows
                        If aDCs.Contains(CStr(r.Cells("DCNumber").Value)) Then
                            fd.FindGrid.CurrentCell = r.Cells("Selected")
@@ -17,15 +18,7 @@ Public Class PickDCTests
         Using f As OEUpdtSLS = OpenScreen()
             f.cmdNew.PerformClick()
             Dim aCustomers() As String = {}
-            Answer(Sub(d)
-                       Dim fd As OEFindDCs = CType(d, OEFindDCs)
-                       aCustomers = fd.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("VendorId").Value & " " & r.Cells("VendorName").Value)).ToArray()
-                       fd.FindGrid.CurrentCell = fd.FindGrid.Rows(0).Cells("Selected")
-                       fd.FindGrid.Rows(0).Cells("Selected").Value = 1
-                       fd.FindGrid.CurrentCell = fd.FindGrid.Rows(1).Cells("Selected")
-                       fd.FindGrid.Rows(1).Cells("Selected").Value = 1
-                       fd.FindNow.PerformClick()
-                   End Sub)
+            Tick({"DC26-00001", "DC26-00002"}, Sub(fd) aCustomers = fd.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("VendorId").Value & " " & r.Cells("VendorName").Value)).ToArray())
             AnswerButton("Yes")
             f.pickDC.PerformClick()
             Assert.Equal({"C001 Ali Traders", "C001 Ali Traders"}, aCustomers)
