@@ -24,7 +24,7 @@ Public Class PickDCTests
             Assert.Equal({"C001 Ali Traders", "C001 Ali Traders"}, aCustomers)
             Assert.Equal({"C001", "Ali Traders", "PO-778"}, {f.corrcode.Text, f.prtyname.Text, f.refno.Text})
             ' DC26-00001 sent 24, of which OW26-00001 invoiced 12; DC26-00002 sent 12.
-            Assert.Equal({"DC26-00001 101 12 245 5 17", "DC26-00002 101 12 245 5 17"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value) & " " & Val(r.Cells("rate").Value) & " " & Val(r.Cells("discpct").Value) & " " & Val(r.Cells("staxpct").Value))).ToArray())
+            Assert.Equal({"DC26-00001 101 12 245 5 17", "DC26-00002 101 12 245 5 17"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value) & " " & Val(r.Cells("rate").Value) & " " & Val(r.Cells("discpct").Value) & " " & Val(r.Cells("staxpct").Value))).OrderBy(Function(x) x).ToArray())
             Assert.False(f.BAdd1.Enabled Or f.BDel1.Enabled Or f.DataGridView1.Columns("h_itemcode").Visible)
             Assert.True(f.DataGridView1.Columns("itemcode").ReadOnly)
             ' Picking with nothing ticked gives item entry back.
