@@ -43,6 +43,7 @@ insert into glmast (brancode,vochtype,vochno,vochdate,corrcode,prtyname,spercode
  (1,'POR','POR26-00001','2026-11-12','C002','Noor Stores',null,null,0);
 insert into ictran (brancode,vochtype,vochno,tranno,vochdate,itemcode,itemdesc,qty,rate,amount,discpct,staxpct,stcktran,iscancel) values
  (1,'SQT','SQT26-00001',1,'2026-11-01',101,'Olive Oil 1L',36,245,8820,5,17,0,0),
+ (1,'SQT','SQT26-00001',2,'2026-11-01',102,'Green Tea 100g',48,118,5664,0,17,0,0),
  (1,'SQT','SQT26-00002',1,'2026-11-10',102,'Green Tea 100g',48,118,5664,0,17,0,0),
  (1,'POR','POR26-00001',1,'2026-11-12',102,'Green Tea 100g',96,88,8448,0,0,0,0);
 
@@ -52,6 +53,7 @@ insert into glmast (brancode,vochtype,vochno,vochdate,corrcode,prtyname,refno,re
  (1,'DC','DC26-00002','2026-11-18','C001','Ali Traders','PO-778','Second delivery',1,'SQT26-00001',1,0,0);
 insert into ictran (brancode,vochtype,vochno,tranno,vochdate,locacode,itemcode,itemdesc,qty,qtyc,qtyp,sqtno,stcktran,drcrtype,drcrsign,iscancel) values
  (1,'DC','DC26-00001',1,'2026-11-15',1,101,'Olive Oil 1L',24,2,0,'SQT26-00001',1,'C',-1,0),
+ (1,'DC','DC26-00001',2,'2026-11-15',1,102,'Green Tea 100g',48,2,0,'SQT26-00001',1,'C',-1,0),
  (1,'DC','DC26-00002',1,'2026-11-18',1,101,'Olive Oil 1L',12,1,0,'SQT26-00001',1,'C',-1,0);
 
 -- Saved sales invoices: one of unit OW that invoiced half of the first challan, one of unit AH.

@@ -122,7 +122,7 @@ Partial Public Class OEUpdtSLS
         End If
         If IsDBNull(sTable.Rows(0)("measunit")) Then
         Else
-            measunit.Text = Val(sTable.Rows(0)("measunit"))
+            measunit.Text = Trim(sTable.Rows(0)("measunit"))
         End If
         ' pkngunit is read with errors suppressed; a failure leaves the field unchanged.
         On Error Resume Next
@@ -260,9 +260,9 @@ Partial Public Class OEUpdtSLS
                 mQuery += "b.qty,b.qtyc,b.qtyp,b.itemremarks,isnull(x.rate,0) as rate,isnull(x.discpct,0) as discpct,isnull(x.staxpct,0) as staxpct "
                 mQuery += "From ((ictran" & sYearTag & " b "
                 mQuery += "left join icitems" & sYearTag & " c on c.itemcode=b.itemcode) "
-                ' Rate, discount and tax percentages come from the quotation line named by sqtno.
-                ' If there is no quotation line, they default to 0.
-                mQuery += "left join ictran x on x.vochtype='SQT' and x.vochno=b.sqtno)"
+                ' Rate, discount and tax percentages come from the line of the same item in the
+                ' quotation named by sqtno. If there is no quotation line, they default to 0.
+                mQuery += "left join ictran x on x.vochtype='SQT' and x.vochno=b.sqtno and x.itemcode=b.itemcode)"
                 mQuery += "where b.brancode=" & Val(brancode.Text) & " "
                 mQuery += "and b.vochtype='" & sTable & "' and b.vochno in('" & sDCList & "') "
                 mQuery += "order by b.tranno "

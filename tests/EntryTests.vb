@@ -44,8 +44,9 @@ Public Class EntryTests
             Assert.Equal({24, 250, 6000, 600, 17, 918, 6318}, {"qty", "rate", "amount", "discamnt", "staxpct", "staxamnt", "netamnt"}.Select(Function(c) Cell(f, 0, c)).ToArray())
             Assert.Equal("Green Tea 100g", f.DataGridView1.Rows(1).Cells("itemdesc").Value)
             Assert.Equal(30, Cell(f, 1, "qty"))
+            Assert.Equal({"CTN", "24", "PCS"}, {f.pkngunit.Text, f.packsize.Text, f.measunit.Text})
             ' The stock grid shows the item's stock per store.
-            Assert.Equal({"Main Store", "480"}, {CStr(f.GridStock.Rows(0).Cells("StoreName").Value), CStr(Val(f.GridStock.Rows(0).Cells("Stock").Value))})
+            Assert.Equal({"Main Store", "432"}, {CStr(f.GridStock.Rows(0).Cells("StoreName").Value), CStr(Val(f.GridStock.Rows(0).Cells("Stock").Value))})
             Assert.Equal({"54", "9600", "600", "1530", "10530", "527", "10003", "10153"}, {f.tqty.Text, f.tamount.Text, f.tdiscamnt.Text, f.tstaxamnt.Text, f.gnetamnt.Text, f.invdisca.Text, f.tnetamnt.Text, f.nnetamnt.Text})
             f.cmdSav.PerformClick()
             Assert.Equal("OW26-00002", f.vochno.Text)

@@ -21,10 +21,10 @@ Public Class PickDCTests
             Tick({"DC26-00001", "DC26-00002"}, Sub(fd) aCustomers = fd.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("VendorId").Value & " " & r.Cells("VendorName").Value)).ToArray())
             AnswerButton("Yes")
             f.pickDC.PerformClick()
-            Assert.Equal({"C001 Ali Traders", "C001 Ali Traders"}, aCustomers)
+            Assert.Equal({"C001 Ali Traders", "C001 Ali Traders", "C001 Ali Traders"}, aCustomers)
             Assert.Equal({"C001", "Ali Traders", "PO-778"}, {f.corrcode.Text, f.prtyname.Text, f.refno.Text})
             ' DC26-00001 sent 24, of which OW26-00001 invoiced 12; DC26-00002 sent 12.
-            Assert.Equal({"DC26-00001 101 12 245 5 17", "DC26-00002 101 12 245 5 17"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value) & " " & Val(r.Cells("rate").Value) & " " & Val(r.Cells("discpct").Value) & " " & Val(r.Cells("staxpct").Value))).OrderBy(Function(x) x).ToArray())
+            Assert.Equal({"DC26-00001 101 12 245 5 17", "DC26-00001 102 48 118 0 17", "DC26-00002 101 12 245 5 17"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value) & " " & Val(r.Cells("rate").Value) & " " & Val(r.Cells("discpct").Value) & " " & Val(r.Cells("staxpct").Value))).OrderBy(Function(x) x).ToArray())
             Assert.False(f.BAdd1.Enabled Or f.BDel1.Enabled Or f.DataGridView1.Columns("h_itemcode").Visible)
             Assert.True(f.DataGridView1.Columns("itemcode").ReadOnly)
             ' Picking with nothing ticked gives item entry back.
@@ -43,7 +43,7 @@ Public Class PickDCTests
             Tick({"DC26-00001", "DC26-00002"})
             AnswerButton("Yes")
             f.pickDC.PerformClick()
-            Assert.Equal({"DC26-00002"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value)).ToArray())
+            Assert.Equal({"DC26-00001 102", "DC26-00002 101"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value)).OrderBy(Function(x) x).ToArray())
         End Using
     End Sub
 End Class
