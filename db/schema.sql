@@ -1,5 +1,5 @@
 -- The tables and columns that the screens read and write. Text stays text where the code writes
--- text: entrdate ('yyyyMMdd hh:mm'), updtdate, cancdate ('' or null), deliverydate, and
+-- text: entrdate ('yyyyMMdd HH:mm'), updtdate, cancdate ('' or null), deliverydate, and
 -- adposting.postdate ('yyyyMMdd', compared as text).
 create table glbranches (
   brancode int not null primary key,

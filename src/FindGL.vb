@@ -122,13 +122,13 @@ Public Class FindGL
         mFindQuery = mFindQuery + "order by a.vochno,b.tranno "
 
         If (Len(Trim(mTopFindNumbers)) > 0) Then
-            mFindQuery = Trim(Replace(mFindQuery, mTopFindNumbers, ""))
+            mFindQuery = Trim(Replace(mFindQuery, "select top " + mTopFindNumbers, "select "))
         End If
 
-        ' Only the first search in this window is limited to the top rows; later searches return
-        ' every match. The replacement consumes the space after "select", so the value must carry
-        ' its own separator: "100 " gives "select top 100 a.vochno".
-        If mTopFindSw <= 0 Then
+        ' Only the first search in this window is limited to the top rows, when a number is set;
+        ' later searches return every match. The replacement consumes the space after "select", so
+        ' the value must carry its own separator: "100 " gives "select top 100 a.vochno".
+        If mTopFindSw <= 0 And Len(Trim(mTopFindNumbers)) > 0 Then
             mTopFindSw = 1
             mFindQuery = Trim(Replace(mFindQuery, "select ", "select top " + mTopFindNumbers) + " ")
         End If

@@ -126,14 +126,13 @@ Public Class FindIC
             End If
         End If
         mFindQuery += "order by a.vochno,b.tranno "
-        ' Any occurrence of mTopFindNumbers is stripped from the built query before the cap is
-        ' applied.
+        ' A "top" cap is taken off the built query before the cap is applied.
         If Len(Trim(mTopFindNumbers)) > 0 Then
-            mFindQuery = Trim(Replace(mFindQuery, mTopFindNumbers, ""))
+            mFindQuery = Trim(Replace(mFindQuery, "select top " + mTopFindNumbers, "select "))
         End If
-        ' Only the first search after the form opens is capped with "top"; mTopFindSw then stays
-        ' 1, so later searches return every match.
-        If mTopFindSw <= 0 Then
+        ' Only the first search after the form opens is capped with "top", when a number is set;
+        ' mTopFindSw then stays 1, so later searches return every match.
+        If mTopFindSw <= 0 And Len(Trim(mTopFindNumbers)) > 0 Then
             mTopFindSw = 1
             mFindQuery = Trim(Replace(mFindQuery, "select ", "select top " + mTopFindNumbers) + " ")
         End If

@@ -132,7 +132,7 @@ Public Class FindUnInvoiced
             ' A purchase order stays listed only while no live glmast row with stcktran of 1 or
             ' more carries its number in porno. Once a stock transaction is saved against it, the
             ' order drops out.
-            mFindQuery = mFindQuery & "and not exists(select top 1 x.vochno from glmast x where (x.iscancel is null or x.iscancel<=0) "
+            mFindQuery = mFindQuery & "and not exists(select top 1 x.vochno from glmast" & sYearTag & " x where (x.iscancel is null or x.iscancel<=0) "
             mFindQuery = mFindQuery & "and isnull(x.stcktran,0)>=1 and x.porno=a.vochno "
             mFindQuery = mFindQuery & ") "
             ' Lines of one document come out together, in tranno order. A document with no ictran
@@ -190,7 +190,7 @@ Public Class FindUnInvoiced
                 End If
             End If
             ' Same rule for quotations, matched through squoteno instead of porno.
-            mFindQuery = mFindQuery & "and not exists(select top 1 x.vochno from glmast x where (x.iscancel is null or x.iscancel<=0) "
+            mFindQuery = mFindQuery & "and not exists(select top 1 x.vochno from glmast" & sYearTag & " x where (x.iscancel is null or x.iscancel<=0) "
             mFindQuery = mFindQuery & "and isnull(x.stcktran,0)>=1 and x.squoteno=a.vochno "
             mFindQuery = mFindQuery & ") "
             mFindQuery = mFindQuery & "order by a.vochno,b.tranno "

@@ -268,10 +268,8 @@ Public Class OEFindDCs
         If view.Columns(e.ColumnIndex).GetType() Is GetType(DataGridViewCheckBoxColumn) And e.RowIndex >= 0 Then
             Dim sDCNumSelected As String = Trim(view.CurrentRow.Cells("DCNumber").Value)
             If (IsDBNull(view.CurrentRow.Cells("Selected").Value)) Then
-                ' First removes the number with its trailing comma, then any bare occurrence left
-                ' over, such as the last entry.
-                SelectedDCs.Text = Trim(Replace(SelectedDCs.Text, (sDCNumSelected & ",").ToString, ""))
-                SelectedDCs.Text = Trim(Replace(SelectedDCs.Text, (sDCNumSelected).ToString, ""))
+                ' Removes the entry that is this number, leaving the others as they are.
+                SelectedDCs.Text = Join(Split(Trim(SelectedDCs.Text), ",").Where(Function(x) x <> sDCNumSelected).ToArray(), ",")
             Else
                 Dim validate As VariantType = view.CurrentRow.Cells("Selected").Value
                 ' Any value of 1 or more counts as ticked and 0 as unticked. DBNull was handled
@@ -279,7 +277,7 @@ Public Class OEFindDCs
                 If Val(view.CurrentRow.Cells("Selected").Value) >= 1 Then
                     ' A number already listed is not added again, so ticking a second line of the
                     ' same challan keeps one entry.
-                    If Trim(SelectedDCs.Text).Contains(sDCNumSelected) Then
+                    If Split(Trim(SelectedDCs.Text), ",").Contains(sDCNumSelected) Then
                         ' Do nothing
                     Else
                         ' No leading comma on the first entry, e.g. "" then "101", then "101,102".
@@ -290,8 +288,7 @@ Public Class OEFindDCs
                         End If
                     End If
                 Else
-                    SelectedDCs.Text = Trim(Replace(SelectedDCs.Text, (sDCNumSelected & ",").ToString, ""))
-                    SelectedDCs.Text = Trim(Replace(SelectedDCs.Text, (sDCNumSelected).ToString, ""))
+                    SelectedDCs.Text = Join(Split(Trim(SelectedDCs.Text), ",").Where(Function(x) x <> sDCNumSelected).ToArray(), ",")
                 End If
             End If
         End If

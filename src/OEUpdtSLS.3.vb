@@ -343,17 +343,17 @@ Partial Public Class OEUpdtSLS
             If Len(Trim(mErrMessage)) <= 0 Then
                 ' Stock rows are rebuilt from the inventory lines with a signed quantity. For
                 ' example, a qty of 5 with a drcrsign of -1 gives a stockqty of -5. The rebuilt
-                ' rows have iscancel 0.
+                ' rows carry the lines' iscancel, 1 since the first step.
                 mQuery = "insert into icitemstock(brancode,vochtype,vochno,locacode,itemcode,stockqty,iscancel) "
-                mQuery = mQuery & "select brancode,vochtype,vochno,locacode,itemcode,qty*drcrsign,0 " & _
-                         "from ictran" & _
+                mQuery = mQuery & "select brancode,vochtype,vochno,locacode,itemcode,qty*drcrsign,iscancel " & _
+                         "from ictran" & sYearTag & _
                          " Where vochtype='" & Replace(vochtype.Text, "'", "''") & _
                          "' and vochno='" & Replace(vochno.Text, "'", "''") & _
                          "' and brancode=" & Val(brancode.Text) & " "
                 mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             End If
-            ' The ledger link is removed whether or not the steps above succeeded.
-            Call ADGLLink.RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
+            ' The ledger link is removed only when the steps above succeeded.
+            If Len(Trim(mErrMessage)) <= 0 Then Call ADGLLink.RemoveGLLink(brancode.Text, vochtype.Text, vochno.Text)
             If Len(Trim(mErrMessage)) > 0 Then
                 ' Counting the failure blocks further cancel attempts through the check at the top
                 ' of this handler.

@@ -82,13 +82,13 @@ Partial Public Class OEUpdtSLS
         If Len(Trim(vochno.Text)) <= 0 Or vochno.Text = "**NEW**" Then vochno.Text = ChckOEVno(Val(brancode.Text), vochtype.Text, Format(vochdate.Value, "yy"), Trim(sunitprefix.Text))
         mQuery = "brancode=" & Val(brancode.Text) & " and  vochtype='" & SqlQuote(Trim(vochtype.Text)) & "' "
         mQuery = mQuery & "and vochno='" & SqlQuote(Trim(vochno.Text)) & "' "
-        If check_tranexist(dsnCompType, dsnCompStr, "glmast", mQuery) = True Then GoTo InsertUpdt
+        If check_tranexist(dsnCompType, dsnCompStr, "glmast" & sYearTag, mQuery) = True Then GoTo InsertUpdt
 
-        mQuery = "Insert Into glmast(brancode,vochtype,vochno,"
+        mQuery = "Insert Into glmast" & sYearTag & "(brancode,vochtype,vochno,"
         mQuery = mQuery & "iscancel,cancuser,cancdate,entruser,entrdate) "
         mQuery = mQuery & "Values(" & Val(brancode.Text) & ",'" & SqlQuote(vochtype.Text) & "',"
         mQuery = mQuery & "'" & SqlQuote(Trim(vochno.Text)) & "',"
-        mQuery = mQuery & "0,'','','" & sUserId & "','" & Format(Now, "yyyyMMdd hh:mm") & "'"
+        mQuery = mQuery & "0,'','','" & sUserId & "','" & Format(Now, "yyyyMMdd HH:mm") & "'"
         mQuery = mQuery & ")"
         mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
         If Len(Trim(mErrMessage)) <= 0 Then
@@ -124,7 +124,7 @@ InsertUpdt:
             mQuery = mQuery & "salesamnt=" & Val(nnetamnt.Text) & ","
             mQuery = mQuery & "iscancel=0,cancuser='',cancdate=null,"
             mQuery = mQuery & "updtuser='" & sUserId & "',"
-            mQuery = mQuery & "updtdate='" & Format(Now, "yyyy/MM/dd hh:mm") & "' "
+            mQuery = mQuery & "updtdate='" & Format(Now, "yyyy/MM/dd HH:mm") & "' "
             mQuery = mQuery & "where vochtype='" & SqlQuote(vochtype.Text) & "' and vochno='" & SqlQuote(vochno.Text) & "' and brancode=" & Val(brancode.Text) & " "
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(mErrMessage)) > 0 Then
@@ -264,6 +264,8 @@ InsertUpdt:
         If Len(Trim(mErrMessage)) <= 0 And Len(Trim(SQL)) > 0 Then
             mErrMessage = exec_sql(dsnCompType, dsnCompStr, SQL)
             If Len(Trim(mErrMessage)) > 0 Then
+                ' The lines cancelled above come back, and the new lines that went in are taken out.
+                exec_sql(dsnCompType, dsnCompStr, "delete from ictran" & sYearTag & " where iscancel=0 and vochtype=@p0 and vochno=@p1 and brancode=@p2; update ictran" & sYearTag & " set iscancel=0 where iscancel=1 and vochtype=@p0 and vochno=@p1 and brancode=@p2", vochtype.Text, vochno.Text, Val(brancode.Text))
                 MsgBox(mErrMessage)
                 Exit Sub
             End If

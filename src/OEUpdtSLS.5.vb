@@ -175,6 +175,7 @@ Partial Public Class OEUpdtSLS
         With ItemCode1
             .HeaderText = ">"
             .Text = ">"
+            .UseColumnTextForButtonValue = True
             .Name = "h_itemcode"
             .DataPropertyName = "h_itemcode"
             .Width = 20

@@ -134,7 +134,8 @@ Partial Public Class OEUpdtSLS
                                 End If
                                 'Added this code for price master
                                 mBatchrate = ""
-                                ' The rate stays 0 if the item has no saleprice.
+                                ' The rate is the price-master batch rate, else the item's saleprice,
+                                ' else 0.
                                 Dim saleprice = 0.0
                                 If IsDBNull(dbsRedt.Rows(0).Item("saleprice")) Then
                                 Else
@@ -142,7 +143,7 @@ Partial Public Class OEUpdtSLS
                                 End If
                                 mQuery = "select * from icitemrate a "
                                 mQuery = mQuery & "where a.itemcode='" & Replace(Trim(DataGridView1.CurrentRow.Cells("itemcode").Value), "'", "''") & "' "
-                                mQuery = mQuery & "and a.pcatecode in(select top 1 isnull(x.pcatecode,0) as pcatecode from glaccts x "
+                                mQuery = mQuery & "and a.pcatecode in(select top 1 isnull(x.pcatecode,0) as pcatecode from glaccts" & sYearTag & " x "
                                 mQuery = mQuery & "where x.acctcode='" & Replace(Trim(corrcode.Text), "'", "''") & "') "
                                 ' Only rates that take effect on or before the voucher date are
                                 ' considered.
@@ -164,7 +165,7 @@ Partial Public Class OEUpdtSLS
                                 End If
                                 'END
                                 DataGridView1.CurrentRow.Cells("qty").Value = Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
-                                DataGridView1.CurrentRow.Cells("rate").Value = saleprice
+                                DataGridView1.CurrentRow.Cells("rate").Value = If(mBatchrate = "", saleprice, Val(mBatchrate))
                                 DataGridView1.CurrentRow.Cells("amount").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("qty").Value) * Val(DataGridView1.CurrentRow.Cells("rate").Value), 2)
                                 ' The discount is rounded to whole units, but amount and netamnt
                                 ' keep 2 decimals. Example: amount 283.50 at 10% gives 28.35,

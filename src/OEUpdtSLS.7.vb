@@ -89,7 +89,8 @@ Partial Public Class OEUpdtSLS
                                 End If
                                 s1 = ""
                                 ' mSrate starts at 0 and holds the item's saleprice when that is
-                                ' present. This value is what goes into the rate cell.
+                                ' present. The rate cell takes the price-master batch rate (s1)
+                                ' when there is one, else this value.
                                 mSrate = 0
                                 If IsDBNull(dt.Rows(0)("saleprice")) Then
                                 Else
@@ -102,7 +103,7 @@ Partial Public Class OEUpdtSLS
                                 mQuery = mQuery & "where a.itemcode='" & Replace(Trim(DataGridView1.CurrentRow.Cells("itemcode").Value), "'", "''") & "' "
                                 ' The customer's price category comes from its account row. A null
                                 ' category is read as 0.
-                                mQuery = mQuery & "and a.pcatecode in(select top 1 isnull(x.pcatecode,0) as pcatecode from glaccts x "
+                                mQuery = mQuery & "and a.pcatecode in(select top 1 isnull(x.pcatecode,0) as pcatecode from glaccts" & sYearTag & " x "
                                 mQuery = mQuery & "where x.acctcode='" & Replace(Trim(corrcode.Text), "'", "''") & "') "
                                 ' Only rates effective on or before the voucher date are taken,
                                 ' and the highest batchrate comes first.
@@ -124,7 +125,7 @@ Partial Public Class OEUpdtSLS
                                 ' qty = cartons * packsize + loose pieces. For example, qtyc 3,
                                 ' packsize 12 and qtyp 5 give 41.
                                 DataGridView1.CurrentRow.Cells("qty").Value = Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
-                                DataGridView1.CurrentRow.Cells("rate").Value = mSrate
+                                DataGridView1.CurrentRow.Cells("rate").Value = If(s1 = "", mSrate, Val(s1))
                                 ' amount is rounded to 2 decimals. For example, 41 * 2.50 =
                                 ' 102.50.
                                 DataGridView1.CurrentRow.Cells("amount").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("qty").Value) * Val(DataGridView1.CurrentRow.Cells("rate").Value), 2)

@@ -175,7 +175,7 @@ Partial Public Class OEUpdtSLS
             sDCNumbers = ""
             sSelectedSUnit = Trim(sunitcode.Text)
             Dim EditForm As OEFindDCs = New OEFindDCs
-            EditForm.ShowDialog() : EditForm = Nothing
+            EditForm.ShowDialog() : EditForm.Dispose() : EditForm = Nothing
 
             mstring = ""
             Dim sTable As String = "DC"
@@ -262,7 +262,7 @@ Partial Public Class OEUpdtSLS
                 mQuery += "left join icitems" & sYearTag & " c on c.itemcode=b.itemcode) "
                 ' Rate, discount and tax percentages come from the line of the same item in the
                 ' quotation named by sqtno. If there is no quotation line, they default to 0.
-                mQuery += "left join ictran x on x.vochtype='SQT' and x.vochno=b.sqtno and x.itemcode=b.itemcode)"
+                mQuery += "left join ictran" & sYearTag & " x on x.vochtype='SQT' and x.vochno=b.sqtno and x.itemcode=b.itemcode)"
                 mQuery += "where b.brancode=" & Val(brancode.Text) & " "
                 mQuery += "and b.vochtype='" & sTable & "' and b.vochno in('" & sDCList & "') "
                 mQuery += "order by b.tranno "
@@ -280,7 +280,7 @@ Partial Public Class OEUpdtSLS
                         sQuery = ""
                         ' Signed quantity already invoiced or returned against this DC number and
                         ' item, across SLS and SRT.
-                        sQuery = "select sum(isnull(b.qty,0)*isnull(b.drcrsign,0)) as qty from ictran b "
+                        sQuery = "select sum(isnull(b.qty,0)*isnull(b.drcrsign,0)) as qty from ictran" & sYearTag & " b "
                         sQuery += "where (b.iscancel is null or b.iscancel<=0) and b.brancode=" & Val(brancode.Text) & " "
                         sQuery += "and b.vochtype in('SLS','SRT') and b.dcno='" & Replace(xgriditemcode, "'", "''") & "' "
                         sQuery += "and b.itemcode=" & xitemcode & " "

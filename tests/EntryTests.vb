@@ -20,8 +20,8 @@ Public Class EntryTests
 
     ' New, one line by typed code with packs and a discount, one with packs and loose units,
     ' invoice discount % and cartage, then Save.
-    Public Shared Function EnterInvoice() As OEUpdtSLS
-        Dim f As OEUpdtSLS = OpenScreen()
+    Public Shared Function EnterInvoice(Optional ByVal sTag As String = "") As OEUpdtSLS
+        Dim f As OEUpdtSLS = OpenScreen("", sTag)
         f.cmdNew.PerformClick()
         TypeCustomer(f, "C001")
         f.BAdd1.PerformClick()
@@ -40,23 +40,28 @@ Public Class EntryTests
     <Fact>
     Public Sub NewInvoiceWithTwoLinesIsSavedAndPosted()
         Using f As OEUpdtSLS = EnterInvoice()
-            ' Line 1: 2 packs of 12 at 250 = 6000, 10% = 600, tax 17% of 5400 = 918.
-            Assert.Equal({24, 250, 6000, 600, 17, 918, 6318}, {"qty", "rate", "amount", "discamnt", "staxpct", "staxamnt", "netamnt"}.Select(Function(c) Cell(f, 0, c)).ToArray())
+            ' Line 1: 2 packs of 12 at the customer's price-master rate 240 = 5760, 10% = 576,
+            ' tax 17% of 5184 = 881.
+            Assert.Equal({24, 240, 5760, 576, 17, 881, 6065}, {"qty", "rate", "amount", "discamnt", "staxpct", "staxamnt", "netamnt"}.Select(Function(c) Cell(f, 0, c)).ToArray())
             Assert.Equal("Green Tea 100g", f.DataGridView1.Rows(1).Cells("itemdesc").Value)
             Assert.Equal(30, Cell(f, 1, "qty"))
             Assert.Equal({"CTN", "24", "PCS"}, {f.pkngunit.Text, f.packsize.Text, f.measunit.Text})
             ' The stock grid shows the item's stock per store.
             Assert.Equal({"Main Store", "432"}, {CStr(f.GridStock.Rows(0).Cells("StoreName").Value), CStr(Val(f.GridStock.Rows(0).Cells("Stock").Value))})
-            Assert.Equal({"54", "9600", "600", "1530", "10530", "527", "10003", "10153"}, {f.tqty.Text, f.tamount.Text, f.tdiscamnt.Text, f.tstaxamnt.Text, f.gnetamnt.Text, f.invdisca.Text, f.tnetamnt.Text, f.nnetamnt.Text})
+            Assert.Equal({"54", "9360", "576", "1493", "10277", "514", "9763", "9913"}, {f.tqty.Text, f.tamount.Text, f.tdiscamnt.Text, f.tstaxamnt.Text, f.gnetamnt.Text, f.invdisca.Text, f.tnetamnt.Text, f.nnetamnt.Text})
+            Dim dSaved As Date = Now
             f.cmdSav.PerformClick()
             Assert.Equal("OW26-00002", f.vochno.Text)
             Assert.False(f.cmdSav.Enabled)
             Dim m As DataRow = Rows("select * from glmast where vochtype='SLS' and vochno='OW26-00002'").Rows(0)
-            Assert.Equal({"C001", "Ali Traders", "OW", "150", "527", "10153"}, {m("corrcode"), m("prtyname"), m("sunitprefix"), Val(m("cartamnt")).ToString(), Val(m("invdisca")).ToString(), Val(m("salesamnt")).ToString()})
+            Assert.Equal({"C001", "Ali Traders", "OW", "150", "514", "9913"}, {m("corrcode"), m("prtyname"), m("sunitprefix"), Val(m("cartamnt")).ToString(), Val(m("invdisca")).ToString(), Val(m("salesamnt")).ToString()})
+            ' Entry and update times are on the 24-hour clock.
+            Assert.Contains(Left(m("entrdate"), 11), {Format(dSaved, "yyyyMMdd HH"), Format(Now, "yyyyMMdd HH")})
+            Assert.Contains(Left(m("updtdate"), 13), {Format(dSaved, "yyyy/MM/dd HH"), Format(Now, "yyyy/MM/dd HH")})
             Dim t As DataTable = Rows("select tranno,itemcode,qty,netamnt,costqty,costrate,costamnt from ictran where vochtype='SLS' and vochno='OW26-00002' order by tranno")
-            Assert.Equal({"1,101,24,6318,-24,200,4800", "2,102,30,4212,-30,90,2700"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) Val(v).ToString()))).ToArray())
+            Assert.Equal({"1,101,24,6065,-24,200,4800", "2,102,30,4212,-30,90,2700"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) Val(v).ToString()))).ToArray())
             Dim g As DataTable = Rows("select acctcode,drcrtype,amount from gltran where vochtype='SLS' and vochno='OW26-00002' order by tranno")
-            Assert.Equal({"C001 D 10153", "4001 C 8473", "2201 C 1530", "4101 C 150"}, g.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & Val(r(2))).ToArray())
+            Assert.Equal({"C001 D 9913", "4001 C 8270", "2201 C 1493", "4101 C 150"}, g.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & Val(r(2))).ToArray())
         End Using
     End Sub
 End Class

@@ -52,8 +52,12 @@ Public Class LookupTests
         Assert.Equal({"AH26-00001"}, FindICRows(Sub(fi) fi.FindAcct.Text = "Noor"))
         Assert.Equal({"OW26-00001"}, FindICRows(Sub(fi) fi.FindItem.Text = "Olive"))
         Assert.Equal({"AH26-00001"}, FindICRows(Sub(fi) fi.branddesc.Text = "Verdant"))
-        ' The first search is cut to the top stopfindnumbers rows; Find Now then finds all.
-        stopfindnumbers = "01 "
+        ' The first search is cut to the top stopfindnumbers rows; Find Now then finds all. An
+        ' empty number cuts nothing.
+        stopfindnumbers = ""
+        Assert.Equal({"AH26-00001", "OW26-00001"}, FindICRows(Sub(fi)
+                                                             End Sub))
+        stopfindnumbers = "1 "
         Assert.Equal({"AH26-00001"}, FindICRows(Sub(fi)
                                                 End Sub))
         Assert.Equal({"AH26-00001", "OW26-00001"}, FindICRows(Sub(fi) fi.FindNow.PerformClick()))
@@ -78,6 +82,7 @@ Public Class LookupTests
             f.cmdNew.PerformClick()
             EntryTests.TypeCustomer(f, "C001")
             f.BAdd1.PerformClick()
+            exec_sql(dsnCompType, dsnCompStr, "insert into icitemrate values(102,1,'2026-01-01',115)")
             Dim aLists() As Integer = {}
             Answer(Sub(d)
                        Dim fi As FindItems = CType(d, FindItems)
@@ -88,7 +93,7 @@ Public Class LookupTests
             f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("h_itemcode")
             Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(f.DataGridView1.Columns("h_itemcode").Index, 0))
             Assert.Equal({2, 2}, aLists)
-            Assert.Equal({"102", "Green Tea 100g", "120"}, {CStr(f.DataGridView1.Rows(0).Cells("itemcode").Value), CStr(f.DataGridView1.Rows(0).Cells("itemdesc").Value), CStr(f.DataGridView1.Rows(0).Cells("rate").Value)})
+            Assert.Equal({"102", "Green Tea 100g", "115"}, {CStr(f.DataGridView1.Rows(0).Cells("itemcode").Value), CStr(f.DataGridView1.Rows(0).Cells("itemdesc").Value), CStr(f.DataGridView1.Rows(0).Cells("rate").Value)})
             f.BAdd1.PerformClick()
             Pick("itemcode", "101")
             f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells("itemcode")
@@ -135,6 +140,7 @@ Public Class LookupTests
     <Fact>
     Public Sub LedgerFindListsTheDebitAndCreditLines()
         OpenScreen().Dispose()
+        stopfindnumbers = "1 "
         Dim aLines() As String = {}
         Answer(Sub(d)
                    Dim fg As FindGL = CType(d, FindGL)
@@ -144,11 +150,12 @@ Public Class LookupTests
                End Sub)
         Assert.Equal("OW26-00001", HelpShow("vochno", "GLUpdtJV", "SLS", "vochno", ""))
         Assert.Equal({"C001 3510 0", "4001 0 3000", "2201 0 510"}, aLines)
+        LoadSettings()
     End Sub
 
     <Fact>
     Public Sub UnInvoicedListsQuotationsAndOrdersThatNoStockedDocumentNames()
-        OpenScreen().Dispose()
+        OpenScreen("", "26").Dispose()
         Pick("VoucherNo", "SQT26-00002")
         Assert.Equal("SQT26-00002", HelpShow("squoteno", "OEUpdtSLS", "", "squoteno", ""))
         Dim aRows() As String = {}
@@ -160,7 +167,7 @@ Public Class LookupTests
         Assert.Equal({"SQT26-00002"}, aRows)
         Pick("VoucherNo", "POR26-00001")
         Assert.Equal("POR26-00001", HelpShow("porno", "OEUpdtSLS", "", "porno", ""))
-        exec_sql(dsnCompType, dsnCompStr, "insert into glmast(brancode,vochtype,vochno,porno,stcktran) values(1,'GRN','GRN26-00002','POR26-00001',1)")
+        exec_sql(dsnCompType, dsnCompStr, "insert into glmast26(brancode,vochtype,vochno,porno,stcktran) values(1,'GRN','GRN26-00002','POR26-00001',1)")
         Answer(Sub(d)
                    aRows = Column(CType(d, FindUnInvoiced).FindGrid, 0)
                    d.Close()

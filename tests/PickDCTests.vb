@@ -37,13 +37,37 @@ Public Class PickDCTests
 
     <Fact>
     Public Sub AChallanInvoicedInFullIsNotOfferedAgain()
-        Using f As OEUpdtSLS = OpenScreen()
-            exec_sql(dsnCompType, dsnCompStr, "update ictran set qty=24 where vochno='OW26-00001'")
+        Using f As OEUpdtSLS = OpenScreen("", "26")
+            exec_sql(dsnCompType, dsnCompStr, "update ictran26 set qty=24 where vochno='OW26-00001'")
             f.cmdNew.PerformClick()
             Tick({"DC26-00001", "DC26-00002"})
             AnswerButton("Yes")
             f.pickDC.PerformClick()
             Assert.Equal({"DC26-00001 102", "DC26-00002 101"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value)).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChallanNumbersThatContainOneAnotherAreTickedAndUntickedApart()
+        Using f As OEUpdtSLS = OpenScreen()
+            exec_sql(dsnCompType, dsnCompStr, "insert into glmast(brancode,vochtype,vochno,vochdate,corrcode,sunitcode,stcktran,iscancel) values(1,'DC','DC26-000010','2026-11-20','C001',1,1,0);" &
+                     "insert into ictran(brancode,vochtype,vochno,tranno,itemcode,itemdesc,qty,stcktran,iscancel) values(1,'DC','DC26-000010',1,102,'Green Tea 100g',6,1,0)")
+            f.cmdNew.PerformClick()
+            Dim aLists As New List(Of String)
+            Answer(Sub(d)
+                       Dim fd As OEFindDCs = CType(d, OEFindDCs)
+                       For Each sMark As String In {"DC26-000010 1", "DC26-00001 1", "DC26-00001 0"}
+                           Dim r As DataGridViewRow = fd.FindGrid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("DCNumber").Value) = sMark.Split(" "c)(0))
+                           fd.FindGrid.CurrentCell = r.Cells("Selected")
+                           r.Cells("Selected").Value = Val(sMark.Split(" "c)(1))
+                           aLists.Add(fd.SelectedDCs.Text)
+                       Next
+                       fd.FindNow.PerformClick()
+                   End Sub)
+            AnswerButton("Yes")
+            f.pickDC.PerformClick()
+            Assert.Equal({"DC26-000010", "DC26-000010,DC26-00001", "DC26-000010"}, aLists)
+            Assert.Equal({"DC26-000010 102 6"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("dcno").Value & " " & r.Cells("itemcode").Value & " " & Val(r.Cells("dcqty").Value))).ToArray())
         End Using
     End Sub
 End Class

@@ -8,6 +8,17 @@ Public Class SaveTests
         Using f As OEUpdtSLS = OpenScreen("OW26-00001")
             f.cmdEdt.PerformClick()
             Assert.True(f.cmdSav.Enabled)
+            ' A new line whose remark is too long for the database is refused, and the saved
+            ' line stays as it was.
+            f.BAdd1.PerformClick()
+            EntryTests.TypeCell(f, 1, "itemcode", "102")
+            EntryTests.TypeCell(f, 1, "itemremarks", New String("x"c, 300))
+            AnswerButton("OK")
+            f.cmdSav.PerformClick()
+            Assert.Contains("itemremarks", Seen.Single())
+            Assert.Equal({"12 0"}, Rows("select qty,iscancel from ictran where vochno='OW26-00001'").Rows.Cast(Of DataRow).Select(Function(r) Val(r(0)) & " " & r(1)).ToArray())
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells("itemcode")
+            f.BDel1.PerformClick()
             EntryTests.TypeCell(f, 0, "qtyc", "2")
             f.cmdSav.PerformClick()
             Dim t As DataTable = Rows("select qty,netamnt from ictran where vochtype='SLS' and vochno='OW26-00001'")
@@ -40,7 +51,7 @@ Public Class SaveTests
             Assert.Equal("1", Rows("select iscancel from glmast where vochno='OW26-00001'").Rows(0)(0).ToString())
             Assert.Equal(0, Count("select * from ictran where vochno='OW26-00001' and iscancel=0"))
             Assert.Equal(0, Count("select * from gltran where vochno='OW26-00001'"))
-            Assert.Equal(1, Count("select * from icitemstock where vochno='OW26-00001' and stockqty=-12"))
+            Assert.Equal(1, Count("select * from icitemstock where vochno='OW26-00001' and stockqty=-12 and iscancel=1"))
             Assert.Equal({"", "", "0"}, {f.vochno.Text, f.corrcode.Text, CStr(f.DataGridView1.Rows.Count)})
         End Using
     End Sub
@@ -79,9 +90,24 @@ Public Class SaveTests
             EntryTests.TypeCell(f, 0, "qtyp", "2")
             EntryTests.TypeCell(f, 0, "rate", "-5")
             Assert.Equal("Negative Rate is not allowed!", f.txtMessage.Text)
-            Assert.Equal(500.0, Val(f.DataGridView1.Rows(0).Cells("amount").Value))
+            Assert.Equal(480.0, Val(f.DataGridView1.Rows(0).Cells("amount").Value))
         End Using
     End Sub
+    <Fact>
+    Public Sub WithAYearTagSaveAndCancelKeepToThatYearsTables()
+        Using f As OEUpdtSLS = EntryTests.EnterInvoice("26")
+            Assert.Equal(240.0, Val(f.DataGridView1.Rows(0).Cells("rate").Value))
+            f.cmdSav.PerformClick()
+            Assert.Equal({"OW26-00002", "C001", "9913"}, {f.vochno.Text, f.corrcode.Text, f.nnetamnt.Text})
+            Assert.Equal(1, Count("select * from glmast26 where vochno='OW26-00002' and corrcode='C001'"))
+            AnswerButton("Yes")
+            AnswerButton("OK")
+            f.cmdDel.PerformClick()
+            Assert.Equal(2, Count("select * from icitemstock where vochno='OW26-00002' and iscancel=1"))
+            Assert.Equal(0, Count("select * from glmast"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub InvoicesAreNumberedByPrefixAndYear()
         Using f As OEUpdtSLS = OpenScreen()

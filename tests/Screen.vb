@@ -21,8 +21,20 @@ Public Module Screen
         Assert.Equal("", exec_sql(dsnCompType, dsnCompStr, sDrop & sSchema & File.ReadAllText(Path.Combine(sDb, "sample.sql"))))
     End Sub
 
-    Public Function OpenScreen(Optional ByVal sDoc As String = "") As OEUpdtSLS
+    ''' <summary>
+    ''' Moves the tables of a year to their names with the year tag (glmast26...) and leaves the
+    ''' untagged ones empty.
+    ''' </summary>
+    Public Sub UseYearTables(ByVal sTag As String)
+        sYearTag = sTag
+        For Each s As String In {"glmast", "ictran", "gltran", "glaccts", "icitems"}
+            Assert.Equal("", exec_sql(dsnCompType, dsnCompStr, "drop table if exists " & s & sTag & "; rename table " & s & " to " & s & sTag & "; create table " & s & " like " & s & sTag))
+        Next
+    End Sub
+
+    Public Function OpenScreen(Optional ByVal sDoc As String = "", Optional ByVal sTag As String = "") As OEUpdtSLS
         ResetDatabase()
+        If sTag <> "" Then UseYearTables(sTag)
         sLinkDoc = sDoc
         Seen.Clear()
         Dim f As New OEUpdtSLS
@@ -70,7 +82,12 @@ Public Module Screen
         End If
         f.Tag = "answered"
         Seen.Add(MessageText(f))
-        mAnswers.Dequeue()(f)
+        Try
+            mAnswers.Dequeue()(f)
+        Catch ex As Exception
+            ' An answer that does not fit the window closes it, so the test fails and goes on.
+            Seen.Add("unanswered: " & ex.Message) : f.Close()
+        End Try
     End Sub
 
     ''' <summary>
