@@ -34,7 +34,7 @@ Public Class FindGL
         End Select
     End Function
 
-    Private Sub GLTranlist_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FindGL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' When auto refresh is on, results load as soon as the window opens.
         AutoRefresh.Checked = sFindAutoRefr
         If (AutoRefresh.Checked = True) Then
@@ -43,7 +43,7 @@ Public Class FindGL
 
     End Sub
 
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub FindGL_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -36,13 +36,13 @@ Public Class FindIC
 
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
-    Private Sub GLTranlist_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FindIC_Load(sender As Object, e As EventArgs) Handles Me.Load
         AutoRefresh.Checked = sFindAutoRefr
         If AutoRefresh.Checked = True Then
             Call Find_Now()
         End If
     End Sub
-    Private Sub GLTranlist_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+    Private Sub FindIC_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>

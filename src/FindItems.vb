@@ -33,7 +33,7 @@ Public Class FindItems
         End Select
     End Function
 
-    Private Sub GLTranlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FindItems_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' The lists are bound while AutoRefresh is still unchecked, so the change events raised
@@ -63,7 +63,7 @@ Public Class FindItems
         Me.findcategory.Text = ""
     End Sub
 
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub FindItems_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Me.Cursor = Cursors.Default
     End Sub
     Private Function SqlText(ByVal sValue As String) As String
@@ -137,7 +137,7 @@ Public Class FindItems
         Me.Close()
     End Sub
 
-    Private Sub findvoch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles finditemcode.TextChanged
+    Private Sub finditemcode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles finditemcode.TextChanged
         If Me.AutoRefresh.Checked = True Then
             Find_Now()
         End If
@@ -151,7 +151,7 @@ Public Class FindItems
 
     End Sub
 
-    Private Sub branddesc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles findbrand.TextChanged
+    Private Sub findbrand_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles findbrand.TextChanged
         If Me.AutoRefresh.Checked = True Then
             Find_Now()
         End If

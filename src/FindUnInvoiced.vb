@@ -35,12 +35,12 @@ Public Class FindUnInvoiced
         End Select
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
-    Private Sub GLTranlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FindUnInvoiced_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AutoRefresh.Checked = sFindAutoRefr
         ' With auto refresh saved as on, the list fills as soon as the form opens.
         If AutoRefresh.Checked = True Then Call Find_Now()
     End Sub
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub FindUnInvoiced_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>

@@ -36,11 +36,11 @@ Public Class OEFindDCs
                 Return MyBase.ProcessCmdKey(msg, keyData)
         End Select
     End Function
-    Private Sub GLTranlist_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OEFindDCs_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The list is filled once on open with no filters, before the user types anything.
         Find_Now()
     End Sub
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub OEFindDCs_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>

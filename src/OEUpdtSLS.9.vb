@@ -24,11 +24,11 @@ Partial Public Class OEUpdtSLS
             End If
         End If
     End Sub
-    Private Sub cmdPrnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStaxDup.Click
+    Private Sub cmdStaxDup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStaxDup.Click
         RefrPrnt(4)
     End Sub
 
-    Private Sub cmdPrvw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStaxOrig.Click
+    Private Sub cmdStaxOrig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStaxOrig.Click
         '''''Preview Crystal Report
         RefrPrnt(3)
     End Sub
