@@ -17,16 +17,16 @@ Public Class OEFindDCs
             Case Keys.Enter
                 ' Matching is on the exact runtime type name, so a control derived from TextBox
                 ' under another class name gets the default Enter handling.
-                Dim temp_msg_type = Me.ActiveControl.GetType().Name.Trim.ToString.ToUpper
-                If temp_msg_type = "TextBox".ToUpper Then
+                Dim sTypeName = Me.ActiveControl.GetType().Name.Trim.ToString.ToUpper
+                If sTypeName = "TextBox".ToUpper Then
                     ' Enter moves focus like Tab and is swallowed, so it never reaches the Proceed
                     ' button or the grid from these controls.
                     SendKeys.Send("{tab}")
                     Return True
-                ElseIf temp_msg_type = "ComboBox".ToUpper Then
+                ElseIf sTypeName = "ComboBox".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
-                ElseIf temp_msg_type = "DateTimePicker".ToUpper Then
+                ElseIf sTypeName = "DateTimePicker".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
                 Else
@@ -165,8 +165,8 @@ Public Class OEFindDCs
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
-        Dim PartNo As New DataGridViewTextBoxColumn
-        With PartNo
+        Dim ItemCode As New DataGridViewTextBoxColumn
+        With ItemCode
             .HeaderText = "Item"
             .Name = "itemcode"
             .DataPropertyName = "itemcode"
@@ -179,8 +179,8 @@ Public Class OEFindDCs
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
-        Dim PartDesc As New DataGridViewTextBoxColumn
-        With PartDesc
+        Dim ItemDesc As New DataGridViewTextBoxColumn
+        With ItemDesc
             .HeaderText = "Description"
             .ValueType = GetType(String)
             .Name = "itemdesc"
@@ -193,8 +193,8 @@ Public Class OEFindDCs
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
-        Dim RecQty As New DataGridViewNumericTextBoxColumn
-        With RecQty
+        Dim DCQty As New DataGridViewNumericTextBoxColumn
+        With DCQty
             .HeaderText = "DC Qty"
             .Name = "DCqty"
             .DataPropertyName = "DCqty"
@@ -224,9 +224,9 @@ Public Class OEFindDCs
             .Columns.Add(DCDate)
             .Columns.Add(VendorId)
             .Columns.Add(VendorName)
-            .Columns.Add(PartNo)
-            .Columns.Add(PartDesc)
-            .Columns.Add(RecQty)
+            .Columns.Add(ItemCode)
+            .Columns.Add(ItemDesc)
+            .Columns.Add(DCQty)
         End With
         FindGrid.DataSource = dtFindHelpData.DefaultView
         On Error GoTo 0

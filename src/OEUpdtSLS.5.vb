@@ -119,30 +119,30 @@ Partial Public Class OEUpdtSLS
     ''' the same name whether it is bound or filled by hand.
     ''' </summary>
     Private Sub SetupGridView1()
-        Dim DataGridViebillcol0 As DataGridViewTextBoxColumn
-        Dim DataGridViebillcol12 As DataGridViewTextBoxColumn
-        Dim DataGridViebillcol36 As DataGridViewTextBoxColumn
-        Dim DeptCode As DataGridViewNumericTextBoxColumn
-        Dim CustCode2 As DataGridViewNumericTextBoxColumn
-        Dim CustCode182 As DataGridViewNumericTextBoxColumn
-        Dim CustCode22 As DataGridViewNumericTextBoxColumn
-        Dim CustCode26 As DataGridViewNumericTextBoxColumn
-        Dim CustCode28 As DataGridViewNumericTextBoxColumn
+        Dim TrannoCol As DataGridViewTextBoxColumn
+        Dim DcNoCol As DataGridViewTextBoxColumn
+        Dim MeasUnitCol As DataGridViewTextBoxColumn
+        Dim DcQtyCol As DataGridViewNumericTextBoxColumn
+        Dim DiscPctCol As DataGridViewNumericTextBoxColumn
+        Dim DiscAmntCol As DataGridViewNumericTextBoxColumn
+        Dim StaxAmntCol As DataGridViewNumericTextBoxColumn
+        Dim NetAmntCol As DataGridViewNumericTextBoxColumn
+        Dim StaxPctCol As DataGridViewNumericTextBoxColumn
         Dim ItemCodeCol As DataGridViewTextBoxColumn
-        Dim ItemCode1 As DataGridViewButtonColumn
+        Dim ItemHelpCol As DataGridViewButtonColumn
         Dim ItemDescCol As DataGridViewTextBoxColumn
-        Dim Unit08 As DataGridViewTextBoxColumn
-        Dim Unit14 As DataGridViewTextBoxColumn
-        Dim Unit18 As DataGridViewNumericTextBoxColumn
-        Dim Unit22 As DataGridViewNumericTextBoxColumn
-        Dim Unit26 As DataGridViewNumericTextBoxColumn
-        Dim Unit28 As DataGridViewNumericTextBoxColumn
-        Dim Items1 As DataGridViewNumericTextBoxColumn
-        Dim Remarks As DataGridViewTextBoxColumn
+        Dim PackSizeCol As DataGridViewTextBoxColumn
+        Dim PkngUnitCol As DataGridViewTextBoxColumn
+        Dim QtycCol As DataGridViewNumericTextBoxColumn
+        Dim QtypCol As DataGridViewNumericTextBoxColumn
+        Dim AmountCol As DataGridViewNumericTextBoxColumn
+        Dim QtyCol As DataGridViewNumericTextBoxColumn
+        Dim RateCol As DataGridViewNumericTextBoxColumn
+        Dim ItemRemarksCol As DataGridViewTextBoxColumn
 
 
-        DataGridViebillcol0 = New DataGridViewTextBoxColumn
-        With DataGridViebillcol0
+        TrannoCol = New DataGridViewTextBoxColumn
+        With TrannoCol
             .HeaderText = "#."
             .Name = "tranno"
             .DataPropertyName = "tranno"
@@ -171,8 +171,8 @@ Partial Public Class OEUpdtSLS
         End With
 
         ' This button column holds no data of its own. Its cells show ">" beside the item code.
-        ItemCode1 = New DataGridViewButtonColumn
-        With ItemCode1
+        ItemHelpCol = New DataGridViewButtonColumn
+        With ItemHelpCol
             .HeaderText = ">"
             .Text = ">"
             .UseColumnTextForButtonValue = True
@@ -202,8 +202,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
 
-        Unit08 = New DataGridViewTextBoxColumn
-        With Unit08
+        PackSizeCol = New DataGridViewTextBoxColumn
+        With PackSizeCol
             .HeaderText = "Pack Size"
             .ValueType = GetType(String)
             .Name = "packsize"
@@ -219,8 +219,8 @@ Partial Public Class OEUpdtSLS
             .Visible = False
         End With
 
-        DeptCode = New DataGridViewNumericTextBoxColumn
-        With DeptCode
+        DcQtyCol = New DataGridViewNumericTextBoxColumn
+        With DcQtyCol
             .HeaderText = "D-C Qty"
             .Name = "dcqty"
             .DataPropertyName = "dcqty"
@@ -238,8 +238,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
 
-        Unit14 = New DataGridViewTextBoxColumn
-        With Unit14
+        PkngUnitCol = New DataGridViewTextBoxColumn
+        With PkngUnitCol
             .HeaderText = "Packing Unit"
             .ValueType = GetType(String)
             .Name = "pkngunit"
@@ -253,8 +253,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
 
-        Unit18 = New DataGridViewNumericTextBoxColumn
-        With Unit18
+        QtycCol = New DataGridViewNumericTextBoxColumn
+        With QtycCol
             .HeaderText = "Packing Qty"
             .Name = "qtyc"
             .DataPropertyName = "qtyc"
@@ -270,8 +270,8 @@ Partial Public Class OEUpdtSLS
         End With
 
 
-        DataGridViebillcol36 = New DataGridViewTextBoxColumn
-        With DataGridViebillcol36
+        MeasUnitCol = New DataGridViewTextBoxColumn
+        With MeasUnitCol
             .HeaderText = "Meas-Unit"
             .ValueType = GetType(String)
             .Name = "measunit"
@@ -285,8 +285,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
 
-        Unit22 = New DataGridViewNumericTextBoxColumn
-        With Unit22
+        QtypCol = New DataGridViewNumericTextBoxColumn
+        With QtypCol
             .HeaderText = "# of Units"
             .Name = "qtyp"
             .DataPropertyName = "qtyp"
@@ -301,8 +301,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0"
         End With
 
-        Unit28 = New DataGridViewNumericTextBoxColumn
-        With Unit28
+        QtyCol = New DataGridViewNumericTextBoxColumn
+        With QtyCol
             .HeaderText = "Total Units"
             .Name = "qty"
             .DataPropertyName = "qty"
@@ -322,8 +322,8 @@ Partial Public Class OEUpdtSLS
 
 
 
-        Items1 = New DataGridViewNumericTextBoxColumn
-        With Items1
+        RateCol = New DataGridViewNumericTextBoxColumn
+        With RateCol
             .HeaderText = "Price"
             .Name = "rate"
             .DataPropertyName = "rate"
@@ -339,8 +339,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0.0000"
         End With
 
-        Unit26 = New DataGridViewNumericTextBoxColumn
-        With Unit26
+        AmountCol = New DataGridViewNumericTextBoxColumn
+        With AmountCol
             .HeaderText = "Amount"
             .Name = "amount"
             .DataPropertyName = "amount"
@@ -358,8 +358,8 @@ Partial Public Class OEUpdtSLS
         End With
 
 
-        CustCode2 = New DataGridViewNumericTextBoxColumn
-        With CustCode2
+        DiscPctCol = New DataGridViewNumericTextBoxColumn
+        With DiscPctCol
             .HeaderText = "Disc%"
             .Name = "discpct"
             .DataPropertyName = "discpct"
@@ -375,8 +375,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0.0000"
         End With
 
-        CustCode182 = New DataGridViewNumericTextBoxColumn
-        With CustCode182
+        DiscAmntCol = New DataGridViewNumericTextBoxColumn
+        With DiscAmntCol
             .HeaderText = "Discount"
             .Name = "discamnt"
             .DataPropertyName = "discamnt"
@@ -391,8 +391,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0.00"
         End With
 
-        CustCode28 = New DataGridViewNumericTextBoxColumn
-        With CustCode28
+        StaxPctCol = New DataGridViewNumericTextBoxColumn
+        With StaxPctCol
             .HeaderText = "Stax%"
             .Name = "staxpct"
             .DataPropertyName = "staxpct"
@@ -407,8 +407,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0.0000"
         End With
 
-        CustCode22 = New DataGridViewNumericTextBoxColumn
-        With CustCode22
+        StaxAmntCol = New DataGridViewNumericTextBoxColumn
+        With StaxAmntCol
             .HeaderText = "SalesTax"
             .Name = "staxamnt"
             .DataPropertyName = "staxamnt"
@@ -423,8 +423,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.Format = "#,##0.00"
         End With
 
-        CustCode26 = New DataGridViewNumericTextBoxColumn
-        With CustCode26
+        NetAmntCol = New DataGridViewNumericTextBoxColumn
+        With NetAmntCol
             .HeaderText = "NetAmount"
             .Name = "netamnt"
             .DataPropertyName = "netamnt"
@@ -440,8 +440,8 @@ Partial Public Class OEUpdtSLS
         End With
 
 
-        DataGridViebillcol12 = New DataGridViewTextBoxColumn
-        With DataGridViebillcol12
+        DcNoCol = New DataGridViewTextBoxColumn
+        With DcNoCol
             .HeaderText = "DC#"
             .ValueType = GetType(String)
             .Name = "dcno"
@@ -457,8 +457,8 @@ Partial Public Class OEUpdtSLS
             .DefaultCellStyle.BackColor = Color.WhiteSmoke
         End With
 
-        Remarks = New DataGridViewTextBoxColumn
-        With Remarks
+        ItemRemarksCol = New DataGridViewTextBoxColumn
+        With ItemRemarksCol
             .HeaderText = "Remarks"
             .ValueType = GetType(String)
             .Name = "itemremarks"
@@ -482,26 +482,26 @@ Partial Public Class OEUpdtSLS
             ' Clearing first means a second call rebuilds the grid instead of adding a duplicate
             ' set of columns.
             .Columns.Clear()
-            .Columns.Add(DataGridViebillcol0)
+            .Columns.Add(TrannoCol)
             .Columns.Add(ItemCodeCol)
-            .Columns.Add(ItemCode1)
+            .Columns.Add(ItemHelpCol)
             .Columns.Add(ItemDescCol)
-            .Columns.Add(Unit08)
-            .Columns.Add(DeptCode)
-            .Columns.Add(Unit14)
-            .Columns.Add(Unit18)
-            .Columns.Add(DataGridViebillcol36)
-            .Columns.Add(Unit22)
-            .Columns.Add(Unit28)
-            .Columns.Add(Items1)
-            .Columns.Add(Unit26)
-            .Columns.Add(CustCode2)
-            .Columns.Add(CustCode182)
-            .Columns.Add(CustCode28)
-            .Columns.Add(CustCode22)
-            .Columns.Add(CustCode26)
-            .Columns.Add(DataGridViebillcol12)
-            .Columns.Add(Remarks)
+            .Columns.Add(PackSizeCol)
+            .Columns.Add(DcQtyCol)
+            .Columns.Add(PkngUnitCol)
+            .Columns.Add(QtycCol)
+            .Columns.Add(MeasUnitCol)
+            .Columns.Add(QtypCol)
+            .Columns.Add(QtyCol)
+            .Columns.Add(RateCol)
+            .Columns.Add(AmountCol)
+            .Columns.Add(DiscPctCol)
+            .Columns.Add(DiscAmntCol)
+            .Columns.Add(StaxPctCol)
+            .Columns.Add(StaxAmntCol)
+            .Columns.Add(NetAmntCol)
+            .Columns.Add(DcNoCol)
+            .Columns.Add(ItemRemarksCol)
             .Refresh()
         End With
     End Sub

@@ -71,8 +71,8 @@ Partial Public Class OEUpdtSLS
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        Dim dbsRedt As DataTable
-        Dim dbsRedt1 As DataTable
+        Dim dt As DataTable
+        Dim dt2 As DataTable
         Dim mBatchrate As String
 
         If (AddMode >= 1) Then
@@ -89,16 +89,16 @@ Partial Public Class OEUpdtSLS
                         ' code.
                         mQuery = mQuery & "where (iscancel is null or iscancel<=0) "
                         mQuery = mQuery & "and itemcode=" & Val(DataGridView1.CurrentRow.Cells("itemcode").Value) & " "
-                        dbsRedt = getdata(dsnCompType, dsnCompStr, mQuery)
+                        dt = getdata(dsnCompType, dsnCompStr, mQuery)
                         mErrMessage = " "
-                        If dbsRedt.Rows.Count <= 0 Then
+                        If dt.Rows.Count <= 0 Then
                             If Len(Trim(DataGridView1.CurrentRow.Cells("itemcode").Value)) > 0 Then
                                 mErrMessage = "Invalid Code, please enter a valid one!"
                                 .CurrentCell.Selected = True
                                 Beep()
                             End If
                         Else
-                            If IsDBNull(dbsRedt.Rows(0).Item("itemcode")) Then
+                            If IsDBNull(dt.Rows(0).Item("itemcode")) Then
                                 ' A missing itemcode on the last grid row gives no error.
                                 If Len(Trim(DataGridView1.CurrentRow.Cells("itemcode").Value)) > 0 And e.RowIndex <> .Rows.Count - 1 Then
                                     mErrMessage = "Invalid Code, please enter a valid one!"
@@ -108,38 +108,38 @@ Partial Public Class OEUpdtSLS
                             Else
                                 ' When a field is null, the value already in the text box and the
                                 ' cell is kept.
-                                If IsDBNull(dbsRedt.Rows(0).Item("itemdesc")) Then
+                                If IsDBNull(dt.Rows(0).Item("itemdesc")) Then
                                 Else
-                                    itemdesc.Text = Trim(dbsRedt.Rows(0).Item("itemdesc"))
-                                    DataGridView1.CurrentRow.Cells("itemdesc").Value = Trim(dbsRedt.Rows(0).Item("itemdesc"))
+                                    itemdesc.Text = Trim(dt.Rows(0).Item("itemdesc"))
+                                    DataGridView1.CurrentRow.Cells("itemdesc").Value = Trim(dt.Rows(0).Item("itemdesc"))
                                 End If
-                                If IsDBNull(dbsRedt.Rows(0).Item("packsize")) Then
+                                If IsDBNull(dt.Rows(0).Item("packsize")) Then
                                 Else
-                                    packsize.Text = Val(dbsRedt.Rows(0).Item("packsize"))
-                                    DataGridView1.CurrentRow.Cells("packsize").Value = Val(dbsRedt.Rows(0).Item("packsize"))
+                                    packsize.Text = Val(dt.Rows(0).Item("packsize"))
+                                    DataGridView1.CurrentRow.Cells("packsize").Value = Val(dt.Rows(0).Item("packsize"))
                                 End If
-                                If IsDBNull(dbsRedt.Rows(0).Item("pkngunit")) Then
+                                If IsDBNull(dt.Rows(0).Item("pkngunit")) Then
                                 Else
-                                    pkngunit.Text = Trim(dbsRedt.Rows(0).Item("pkngunit"))
-                                    DataGridView1.CurrentRow.Cells("pkngunit").Value = Trim(dbsRedt.Rows(0).Item("pkngunit"))
+                                    pkngunit.Text = Trim(dt.Rows(0).Item("pkngunit"))
+                                    DataGridView1.CurrentRow.Cells("pkngunit").Value = Trim(dt.Rows(0).Item("pkngunit"))
                                 End If
-                                If IsDBNull(dbsRedt.Rows(0).Item("measunit")) Then
+                                If IsDBNull(dt.Rows(0).Item("measunit")) Then
                                 Else
-                                    measunit.Text = Trim(dbsRedt.Rows(0).Item("measunit"))
-                                    DataGridView1.CurrentRow.Cells("measunit").Value = Trim(dbsRedt.Rows(0).Item("measunit"))
+                                    measunit.Text = Trim(dt.Rows(0).Item("measunit"))
+                                    DataGridView1.CurrentRow.Cells("measunit").Value = Trim(dt.Rows(0).Item("measunit"))
                                 End If
-                                If IsDBNull(dbsRedt.Rows(0).Item("staxpct")) Then
+                                If IsDBNull(dt.Rows(0).Item("staxpct")) Then
                                 Else
-                                    DataGridView1.CurrentRow.Cells("staxpct").Value = Val(dbsRedt.Rows(0).Item("staxpct"))
+                                    DataGridView1.CurrentRow.Cells("staxpct").Value = Val(dt.Rows(0).Item("staxpct"))
                                 End If
                                 'Added this code for price master
                                 mBatchrate = ""
                                 ' The rate is the price-master batch rate, else the item's saleprice,
                                 ' else 0.
                                 Dim saleprice = 0.0
-                                If IsDBNull(dbsRedt.Rows(0).Item("saleprice")) Then
+                                If IsDBNull(dt.Rows(0).Item("saleprice")) Then
                                 Else
-                                    saleprice = Val(dbsRedt.Rows(0).Item("saleprice"))
+                                    saleprice = Val(dt.Rows(0).Item("saleprice"))
                                 End If
                                 mQuery = "select * from icitemrate a "
                                 mQuery = mQuery & "where a.itemcode='" & Replace(Trim(DataGridView1.CurrentRow.Cells("itemcode").Value), "'", "''") & "' "
@@ -151,16 +151,16 @@ Partial Public Class OEUpdtSLS
                                 ' Sorting makes row 0 the highest batchrate among the rates in
                                 ' effect on or before the voucher date.
                                 mQuery = mQuery & "order by a.batchrate desc "
-                                dbsRedt1 = getdata(dsnCompType, dsnCompStr, mQuery)
-                                If dbsRedt1.Rows.Count <= 0 Then
+                                dt2 = getdata(dsnCompType, dsnCompStr, mQuery)
+                                If dt2.Rows.Count <= 0 Then
                                 Else
-                                    If IsDBNull(dbsRedt.Rows(0).Item("saleprice")) Then
+                                    If IsDBNull(dt.Rows(0).Item("saleprice")) Then
                                     Else
-                                        saleprice = Val(dbsRedt.Rows(0).Item("saleprice"))
+                                        saleprice = Val(dt.Rows(0).Item("saleprice"))
                                     End If
-                                    If IsDBNull(dbsRedt1.Rows(0).Item("batchrate")) Then
+                                    If IsDBNull(dt2.Rows(0).Item("batchrate")) Then
                                     Else
-                                        mBatchrate = Val(dbsRedt1.Rows(0).Item("batchrate"))
+                                        mBatchrate = Val(dt2.Rows(0).Item("batchrate"))
                                     End If
                                 End If
                                 'END

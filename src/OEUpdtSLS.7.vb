@@ -17,7 +17,7 @@ Partial Public Class OEUpdtSLS
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Dim dbcomm, dbcomm2 As System.Data.Common.DbCommand
         Dim i1, i2 As Integer
-        Dim tAcctCode, s1, s2 As String
+        Dim tAcctCode, mBatchrate, s2 As String
         Dim dt, dt2 As DataTable
         Dim ldtpData, ldtpData1 As DataTable
         Dim mSrate As Double
@@ -87,10 +87,10 @@ Partial Public Class OEUpdtSLS
                                 Else
                                     DataGridView1.CurrentRow.Cells("staxpct").Value = Val(dt.Rows(0)("staxpct"))
                                 End If
-                                s1 = ""
+                                mBatchrate = ""
                                 ' mSrate starts at 0 and holds the item's saleprice when that is
-                                ' present. The rate cell takes the price-master batch rate (s1)
-                                ' when there is one, else this value.
+                                ' present. The rate cell takes the price-master batch rate
+                                ' (mBatchrate) when there is one, else this value.
                                 mSrate = 0
                                 If IsDBNull(dt.Rows(0)("saleprice")) Then
                                 Else
@@ -119,13 +119,13 @@ Partial Public Class OEUpdtSLS
                                     End If
                                     If IsDBNull(dt2.Rows(0)("batchrate")) Then
                                     Else
-                                        s1 = Val(dt2.Rows(0)("batchrate"))
+                                        mBatchrate = Val(dt2.Rows(0)("batchrate"))
                                     End If
                                 End If
                                 ' qty = cartons * packsize + loose pieces. For example, qtyc 3,
                                 ' packsize 12 and qtyp 5 give 41.
                                 DataGridView1.CurrentRow.Cells("qty").Value = Val(DataGridView1.CurrentRow.Cells("qtyc").Value) * Val(DataGridView1.CurrentRow.Cells("packsize").Value) + Val(DataGridView1.CurrentRow.Cells("qtyp").Value)
-                                DataGridView1.CurrentRow.Cells("rate").Value = If(s1 = "", mSrate, Val(s1))
+                                DataGridView1.CurrentRow.Cells("rate").Value = If(mBatchrate = "", mSrate, Val(mBatchrate))
                                 ' amount is rounded to 2 decimals. For example, 41 * 2.50 =
                                 ' 102.50.
                                 DataGridView1.CurrentRow.Cells("amount").Value = Math.Round(Val(DataGridView1.CurrentRow.Cells("qty").Value) * Val(DataGridView1.CurrentRow.Cells("rate").Value), 2)

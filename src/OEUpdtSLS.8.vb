@@ -162,7 +162,7 @@ Partial Public Class OEUpdtSLS
             Dim nDiag As Object
 
             Dim xitemcode As Double
-            Dim xgriditemcode As String
+            Dim xdcno As String
             Dim xqty As Double
             Dim xdiscamnt, xsamnt, xamount As Double
             Dim iserialno As Double
@@ -178,7 +178,7 @@ Partial Public Class OEUpdtSLS
             EditForm.ShowDialog() : EditForm.Dispose() : EditForm = Nothing
 
             mstring = ""
-            Dim sTable As String = "DC"
+            Dim sDCType As String = "DC"
             mstring = sDCNumbers
             If Len(Trim(mstring)) > 0 Then
                 dcno.Text = Trim(mstring)
@@ -187,7 +187,7 @@ Partial Public Class OEUpdtSLS
                 dcno.Text = Replace(dcno.Text, ",", "','")
                 Dim sDCList As String = Trim(Replace(Replace(Trim(mstring), "'", "''"), ",", "','"))
                 mQuery = "Select * from glmast" & sYearTag & " where (iscancel is null or iscancel<=0) and brancode=" & Val(brancode.Text) & " "
-                mQuery += "and vochtype='" & sTable & "' and vochno in('" & sDCList & "') "
+                mQuery += "and vochtype='" & sDCType & "' and vochno in('" & sDCList & "') "
                 dsTable = getdata(dsnCompType, dsnCompStr, mQuery)
                 ' Fails when none of the picked numbers is a live DC in this branch.
                 If dsTable.Rows.Count <= 0 Then
@@ -205,7 +205,7 @@ Partial Public Class OEUpdtSLS
                 corrcode.ReadOnly = True
                 h_corrcode.Enabled = False
                 mQuery = "Select * from glmast" & sYearTag & " where (iscancel is null or iscancel<=0) and brancode=" & Val(brancode.Text) & " "
-                mQuery += "and vochtype='" & sTable & "' and vochno in('" & sDCList & "') "
+                mQuery += "and vochtype='" & sDCType & "' and vochno in('" & sDCList & "') "
                 dsTable = getdata(dsnCompType, dsnCompStr, mQuery)
                 ' With several DCs picked, header fields (date, customer, reference, cartage,
                 ' discounts) come from whichever row is returned first.
@@ -264,7 +264,7 @@ Partial Public Class OEUpdtSLS
                 ' quotation named by sqtno. If there is no quotation line, they default to 0.
                 mQuery += "left join ictran" & sYearTag & " x on x.vochtype='SQT' and x.vochno=b.sqtno and x.itemcode=b.itemcode)"
                 mQuery += "where b.brancode=" & Val(brancode.Text) & " "
-                mQuery += "and b.vochtype='" & sTable & "' and b.vochno in('" & sDCList & "') "
+                mQuery += "and b.vochtype='" & sDCType & "' and b.vochno in('" & sDCList & "') "
                 mQuery += "order by b.tranno "
                 dsTable = getdata(dsnCompType, dsnCompStr, mQuery)
                 Dim sTable2 As DataTable
@@ -272,7 +272,7 @@ Partial Public Class OEUpdtSLS
                 Dim sQuery As String
                 For n = 0 To dsTable.Rows.Count - 1
                     If IsDBNull(dsTable.Rows(n).Item("itemcode")) = False Then
-                        xgriditemcode = Trim(dsTable.Rows(n).Item("vochno"))
+                        xdcno = Trim(dsTable.Rows(n).Item("vochno"))
                         xamount = 0 : xdiscamnt = 0 : xsamnt = 0 : iserialno = 0
                         xitemcode = Val(dsTable.Rows(n).Item("itemcode"))
                         xqty = IIf(IsDBNull(dsTable.Rows(n).Item("qty")) = True, 0, dsTable.Rows(n).Item("qty"))
@@ -282,7 +282,7 @@ Partial Public Class OEUpdtSLS
                         ' item, across SLS and SRT.
                         sQuery = "select sum(isnull(b.qty,0)*isnull(b.drcrsign,0)) as qty from ictran" & sYearTag & " b "
                         sQuery += "where (b.iscancel is null or b.iscancel<=0) and b.brancode=" & Val(brancode.Text) & " "
-                        sQuery += "and b.vochtype in('SLS','SRT') and b.dcno='" & Replace(xgriditemcode, "'", "''") & "' "
+                        sQuery += "and b.vochtype in('SLS','SRT') and b.dcno='" & Replace(xdcno, "'", "''") & "' "
                         sQuery += "and b.itemcode=" & xitemcode & " "
                         sTable2 = getdata(dsnCompType, dsnCompStr, sQuery)
                         If sTable2.Rows.Count > 0 Then
@@ -299,7 +299,7 @@ Partial Public Class OEUpdtSLS
                             ' Values are positional and must follow the column order set by
                             ' SetupGridView1. The amount, discount and tax cells start at 0 for
                             ' RefrTotal to fill, and the last cell keeps the DC number.
-                            Dim data() As String = {IIf(IsDBNull(dsTable.Rows(n).Item("tranno")) = True, 0, dsTable.Rows(n).Item("tranno")), IIf(IsDBNull(dsTable.Rows(n).Item("itemcode")) = True, " ", dsTable.Rows(n).Item("itemcode")), "", IIf(IsDBNull(dsTable.Rows(n).Item("itemdesc")) = True, " ", dsTable.Rows(n).Item("itemdesc")), IIf(IsDBNull(dsTable.Rows(n).Item("packsize")) = True, 0, dsTable.Rows(n).Item("packsize")), xqty, IIf(IsDBNull(dsTable.Rows(n).Item("pkngunit")) = True, " ", dsTable.Rows(n).Item("pkngunit")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("measunit")) = True, " ", dsTable.Rows(n).Item("measunit")), 0, 0, IIf(IsDBNull(dsTable.Rows(n).Item("rate")) = True, 0, dsTable.Rows(n).Item("rate")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("discpct")) = True, 0, dsTable.Rows(n).Item("discpct")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("staxpct")) = True, 0, dsTable.Rows(n).Item("staxpct")), 0, 0, xgriditemcode}
+                            Dim data() As String = {IIf(IsDBNull(dsTable.Rows(n).Item("tranno")) = True, 0, dsTable.Rows(n).Item("tranno")), IIf(IsDBNull(dsTable.Rows(n).Item("itemcode")) = True, " ", dsTable.Rows(n).Item("itemcode")), "", IIf(IsDBNull(dsTable.Rows(n).Item("itemdesc")) = True, " ", dsTable.Rows(n).Item("itemdesc")), IIf(IsDBNull(dsTable.Rows(n).Item("packsize")) = True, 0, dsTable.Rows(n).Item("packsize")), xqty, IIf(IsDBNull(dsTable.Rows(n).Item("pkngunit")) = True, " ", dsTable.Rows(n).Item("pkngunit")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("measunit")) = True, " ", dsTable.Rows(n).Item("measunit")), 0, 0, IIf(IsDBNull(dsTable.Rows(n).Item("rate")) = True, 0, dsTable.Rows(n).Item("rate")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("discpct")) = True, 0, dsTable.Rows(n).Item("discpct")), 0, IIf(IsDBNull(dsTable.Rows(n).Item("staxpct")) = True, 0, dsTable.Rows(n).Item("staxpct")), 0, 0, xdcno}
                             DataGridView1.Rows.Add(data)
                         End If
                     End If

@@ -10,13 +10,13 @@ Partial Public Class OEUpdtSLS
             prtyname.Text = ""
             ' A blank or all-space code skips the lookup with no message.
             If Len(Trim(corrcode.Text)) Then
-                Dim dt7 As DataTable
+                Dim dt As DataTable
                 mQuery = "Select * from glaccts" & sYearTag & " where brancode=" & Val(brancode.Text) & " and acctcode='" & Replace(corrcode.Text, "'", "''") & "' "
-                dt7 = getdata(dsnCompType, dsnCompStr, mQuery)
-                If dt7.Rows.Count >= 1 Then
+                dt = getdata(dsnCompType, dsnCompStr, mQuery)
+                If dt.Rows.Count >= 1 Then
                     ' A null description leaves the name empty without an error.
-                    If IsDBNull(dt7.Rows(0).Item("acctdesc")) = True Then Exit Sub
-                    prtyname.Text = dt7.Rows(0).Item("acctdesc")
+                    If IsDBNull(dt.Rows(0).Item("acctdesc")) = True Then Exit Sub
+                    prtyname.Text = dt.Rows(0).Item("acctdesc")
                 Else
                     MsgBox("Invalid Code, Please re-enter correct one!")
                     corrcode.Focus()
