@@ -133,7 +133,6 @@ Public Class FindGL
             mFindQuery = Trim(Replace(mFindQuery, "select ", "select top " + mTopFindNumbers) + " ")
         End If
 
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
 
         FindGrid.DataSource = dtFindHelpData.DefaultView
@@ -150,7 +149,6 @@ Public Class FindGL
 
         ' A header double-click has RowIndex -1 and returns nothing, but the window still closes.
         If FindGrid.Rows.Count > 0 AndAlso e.RowIndex >= 0 Then
-            Dim sValu As String = ""
             With FindGrid
                 sFindVochType = vochtype.Text
                 ' Cells(0) is VoucherNo only while it stays the first column of the select list.
@@ -167,7 +165,6 @@ Public Class FindGL
     Private Sub FindGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindGrid.DoubleClick
 
         If FindGrid.SelectedRows.Count > 0 AndAlso FindGrid.SelectedRows(0).Index <> FindGrid.Rows.Count - 1 Then
-            Dim sValu As String = ""
             With FindGrid
                 sFindVochType = vochtype.Text
                 sFindVochNo = .SelectedRows(0).Cells(0).Value

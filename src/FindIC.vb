@@ -136,7 +136,6 @@ Public Class FindIC
             mTopFindSw = 1
             mFindQuery = Trim(Replace(mFindQuery, "select ", "select top " + mTopFindNumbers) + " ")
         End If
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
         FindGrid.DataSource = dtFindHelpData.DefaultView
     End Sub
@@ -149,10 +148,8 @@ Public Class FindIC
     ''' double-click has row -1 and closes the form without setting sHelpSele.
     ''' </summary>
     Private Sub FindGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles FindGrid.CellDoubleClick
-        Dim xlorentry As String
         If FindGrid.Rows.Count > 0 Then
             If Not e.RowIndex < 0 Then
-                xlorentry = ""
                 With FindGrid
                     sFindVochType = vochtype.Text
                     sFindVochNo = .Rows(e.RowIndex).Cells(0).Value

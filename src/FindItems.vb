@@ -114,7 +114,6 @@ Public Class FindItems
             mFindQuery = mFindQuery & "and c.catedesc like '%" & SqlText(Trim(findcategory.Text)) & "%' "
         End If
         mFindQuery = mFindQuery & "order by a.itemcode "
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
         FindGrid.DataSource = dtFindHelpData.DefaultView
     End Sub
@@ -126,7 +125,6 @@ Public Class FindItems
         ' A header double-click has row index -1. It still closes the dialog, but sHelpSele and
         ' sHelpText are not set.
         If FindGrid.Rows.Count > 0 AndAlso e.RowIndex >= 0 Then
-            Dim vchrnum As String = ""
             With FindGrid
                 ' "itemcode" must match the column name in the query's select list.
                 sFindItemCode = .Rows(e.RowIndex).Cells("itemcode").Value

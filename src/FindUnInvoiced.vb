@@ -196,9 +196,6 @@ Public Class FindUnInvoiced
             mFindQuery = mFindQuery & "order by a.vochno,b.tranno "
         End If
 
-        dtFindHelpData = New DataTable("FindHelpData")
-        ' The table from the line above is discarded; the grid binds to the view of what getdata
-        ' returns.
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
         FindGrid.DataSource = dtFindHelpData.DefaultView
     End Sub
@@ -210,7 +207,6 @@ Public Class FindUnInvoiced
     Private Sub FindGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FindGrid.CellDoubleClick
         If FindGrid.Rows.Count > 0 Then
             If Not e.RowIndex < 0 Then
-                Dim sHelpFieldName As String = ""
                 With FindGrid
                     sFindVochType = vochtype.Text
                     ' Cells(0) is VoucherNo only because it is the first column in the select

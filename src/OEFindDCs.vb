@@ -11,8 +11,7 @@ Public Class OEFindDCs
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' The key is read from WParam, not keyData, so it has no modifier flags and Shift+Enter or
         ' Ctrl+Enter also match Keys.Enter.
-        Dim WParam As System.Int32 = msg.WParam.ToInt32()
-        Dim KeyPressed As Keys = CType(WParam, Keys)
+        Dim KeyPressed As Keys = CType(msg.WParam.ToInt32(), Keys)
         Select Case KeyPressed
             Case Keys.Enter
                 ' Matching is on the exact runtime type name, so a control derived from TextBox
@@ -50,13 +49,12 @@ Public Class OEFindDCs
     ''' </summary>
     Private Sub Find_Now()
         ''FIND GRID DISPLAY
-        Dim FindGridView As DataGridViewCellStyle = FindGrid.ColumnHeadersDefaultCellStyle
-        FindGridView.BackColor = Color.Navy
-        FindGridView.ForeColor = Color.White
-        FindGridView.Font = New Font(FindGrid.Font, FontStyle.Bold)
-        FindGridView.Alignment = DataGridViewContentAlignment.MiddleCenter
-        ' Only the local reference is dropped; the header style changes stay on the grid.
-        FindGridView = Nothing
+        With FindGrid.ColumnHeadersDefaultCellStyle
+            .BackColor = Color.Navy
+            .ForeColor = Color.White
+            .Font = New Font(FindGrid.Font, FontStyle.Bold)
+            .Alignment = DataGridViewContentAlignment.MiddleCenter
+        End With
         With FindGrid
             .ReadOnly = True
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
@@ -94,7 +92,6 @@ Public Class OEFindDCs
         End If
         ' Keeps the lines of one challan together in line order.
         mFindQuery = mFindQuery & "order by a.vochno,b.tranno "
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
         '
         Dim selected As New DataGridViewCheckBoxColumn
@@ -264,14 +261,12 @@ Public Class OEFindDCs
     ''' </summary>
     Private Sub FindGrid_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FindGrid.CellValueChanged
         Dim view As DataGridView = CType(sender, DataGridView)
-        Dim drv As Object = view.Rows(e.RowIndex).DataBoundItem
         If view.Columns(e.ColumnIndex).GetType() Is GetType(DataGridViewCheckBoxColumn) And e.RowIndex >= 0 Then
             Dim sDCNumSelected As String = Trim(view.CurrentRow.Cells("DCNumber").Value)
             If (IsDBNull(view.CurrentRow.Cells("Selected").Value)) Then
                 ' Removes the entry that is this number, leaving the others as they are.
                 SelectedDCs.Text = Join(Split(Trim(SelectedDCs.Text), ",").Where(Function(x) x <> sDCNumSelected).ToArray(), ",")
             Else
-                Dim validate As VariantType = view.CurrentRow.Cells("Selected").Value
                 ' Any value of 1 or more counts as ticked and 0 as unticked. DBNull was handled
                 ' above.
                 If Val(view.CurrentRow.Cells("Selected").Value) >= 1 Then
@@ -282,9 +277,9 @@ Public Class OEFindDCs
                     Else
                         ' No leading comma on the first entry, e.g. "" then "101", then "101,102".
                         If Len(Trim(SelectedDCs.Text)) > 0 Then
-                            SelectedDCs.Text = Trim(SelectedDCs.Text) & "," & sDCNumSelected & ""
+                            SelectedDCs.Text = Trim(SelectedDCs.Text) & "," & sDCNumSelected
                         Else
-                            SelectedDCs.Text = "" & sDCNumSelected & ""
+                            SelectedDCs.Text = sDCNumSelected
                         End If
                     End If
                 Else

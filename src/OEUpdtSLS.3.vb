@@ -13,9 +13,7 @@ Partial Public Class OEUpdtSLS
 
 
     Private Sub RefrForm()
-        Dim mUpdRefFlg As Boolean
         Dim mRefDS As DataTable
-        Dim msrefDS As DataTable
 
         ' Fields are reset only while browsing or when starting a new document. While editing an
         ' existing document, what the user typed stays and only the party name, grid and totals
@@ -175,7 +173,6 @@ Partial Public Class OEUpdtSLS
     End Sub
 
     Private Sub ActiForm()
-        Dim mUpdRefFlg As Boolean
         TabControl1.SelectedTab = TabPage1
         If AddMode >= 1 Then
             vochdate.Enabled = True
@@ -297,7 +294,6 @@ Partial Public Class OEUpdtSLS
     Private Sub cmdDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
         TabControl1.SelectedTab = TabPage1
         If AddMode = VariantType.Empty Then
-            Dim vochdates As Date = vochdate.Value
             ' While misErrors is above zero, as after a failed cancellation below, this handler
             ' stops here before asking.
             If misErrors > 0 Then Exit Sub

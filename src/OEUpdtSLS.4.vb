@@ -5,10 +5,9 @@ Imports CrystalDecisions.Shared
 Partial Public Class OEUpdtSLS
     Inherits System.Windows.Forms.Form
     Private Sub cmdsav_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSav.Click
-        Dim SQL, LinkVocType As String
+        Dim SQL As String
         Dim mRowCnt As Integer
         Dim arsRs As DataTable
-        Dim MisReturn As VariantType
 
         spercode.Text = CStr(sperdesc.SelectedValue)
         sunitcode.Text = CStr(sunitdesc.SelectedValue)
@@ -25,22 +24,22 @@ Partial Public Class OEUpdtSLS
         MisErrors = vbEmpty
         'Check if From Date is properly entered
         If MisErrors <= 0 And IsDBNull((vochdate.Value)) Then
-            MisReturn = MsgBox("Date not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Date not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
             MisErrors = MisErrors + 1
         End If
 
         If MisErrors <= 0 And Me.DataGridView1.Rows.Count <= 0 Then
-            MisReturn = MsgBox("No Child Transactions exist, save will not process further", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("No Child Transactions exist, save will not process further", MsgBoxStyle.OkOnly, "WARNING")
             MisErrors = MisErrors + 1
         End If
         'Checking For Party Code
         If MisErrors <= 0 And Len(Trim(corrcode.Text)) <= 0 Then
-            MisReturn = MsgBox("Invalid Party Code, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Party Code, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
             MisErrors = MisErrors + 1
         End If
         'checking for voucher prefix
         If MisErrors <= 0 And Len(Trim(sunitprefix.Text)) <= 0 Then
-            MisReturn = MsgBox("Invalid Sales Unit Prefix, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Sales Unit Prefix, Document cannot be Saved!", MsgBoxStyle.OkOnly, "WARNING")
             MisErrors = MisErrors + 1
         End If
         If MisErrors > 0 Then
@@ -59,14 +58,13 @@ Partial Public Class OEUpdtSLS
         spercode.Text = CStr(sperdesc.SelectedValue)
         mPostCheckDate = Format(vochdate.Value, "yyyyMMdd")
         'Cheking for Posting Date
-        mCheckPostDate = ""
         mCheckPostDate = getitem(dsnCompType, dsnCompStr, "select max(postdate) as postdate from adposting ")
         If IsDBNull(mCheckPostDate) Then
         Else
             If Len(Trim(mCheckPostDate)) <= 0 Then
             Else
                 If mPostCheckDate <= Trim(mCheckPostDate) Then
-                    MisReturn = MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
+                    MsgBox("Cannot enter transactions in Posted Period", MsgBoxStyle.OkOnly, "WARNING")
                     MisErrors = MisErrors + 1
                 End If
             End If
@@ -143,7 +141,6 @@ InsertUpdt:
             End If
         End If
 
-        LinkVocType = ""
         SQL = ""
 
         'Saving Child Inventory Details
@@ -151,12 +148,8 @@ InsertUpdt:
             mtranno = 0
             For mRowCnt = 0 To DataGridView1.Rows.Count - 1
                 If IsDBNull(DataGridView1.Rows.Item(mRowCnt).Cells("itemcode").Value) Then Continue For
-                Dim mItemCode As Double = 0.0
-                mItemCode = Val(DataGridView1.Rows.Item(mRowCnt).Cells("itemcode").Value)
-                Dim mdCostRate As Double = 0.0
-                Dim mCostAmt As Double = 0.0
-                mdCostRate = GetCostRate(Val(brancode.Text), mItemCode, vochtype.Text, vochno.Text)
-                LinkVocType = ""
+                Dim mItemCode As Double = Val(DataGridView1.Rows.Item(mRowCnt).Cells("itemcode").Value)
+                Dim mdCostRate As Double = GetCostRate(Val(brancode.Text), mItemCode, vochtype.Text, vochno.Text)
                 mtranno = mtranno + 1
                 SQL = SQL & "Insert Into ictran" & sYearTag & "(brancode,vochtype,vochno,tranno,"
                 SQL = SQL & "vochdate,itemcode,itemdesc,"
@@ -295,7 +288,6 @@ InsertUpdt:
         'GEN GL LINK
         Call GenrGLLink(brancode.Text, vochtype.Text, vochno.Text)
         If Len(Trim(mErrMessage)) > 0 Then
-FaultyDel:
             MisErrors = MisErrors + 1
             txtMessage.Text = mErrMessage
             MsgBox("Saving Failed ...... " & Trim(mErrMessage))

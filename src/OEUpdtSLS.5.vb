@@ -10,10 +10,9 @@ Partial Public Class OEUpdtSLS
 
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         TabControl1.SelectedTab = TabPage1
-        Dim mFind As String = ""
         ' The lookup is filtered by the current vochtype. A blank or whitespace-only result leaves
         ' the screen untouched.
-        mFind = HelpShow("vochno", Me.Name, vochtype.Text, "vochno", "")
+        Dim mFind As String = HelpShow("vochno", Me.Name, vochtype.Text, "vochno", "")
         If Len(Trim(mFind)) <> 0 Then
             vochno.Text = mFind
             AddMode = VariantType.Empty

@@ -15,11 +15,8 @@ Partial Public Class OEUpdtSLS
     ''' written just before it, so the order qty, amount, discount, tax, net must be kept.
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        Dim dbcomm, dbcomm2 As System.Data.Common.DbCommand
-        Dim i1, i2 As Integer
-        Dim tAcctCode, mBatchrate, s2 As String
+        Dim mBatchrate As String
         Dim dt, dt2 As DataTable
-        Dim ldtpData, ldtpData1 As DataTable
         Dim mSrate As Double
         If AddMode >= 1 Then
             If Not DataGridView1.ReadOnly And DataGridView1.RowCount > 0 Then

@@ -137,8 +137,7 @@ Partial Public Class OEUpdtSLS
         ' The branch can only be switched outside add/edit mode. An empty pick keeps the current
         ' branch, and InitReco is not run.
         If AddMode <= 0 Then
-            Dim xstring As String = ""
-            xstring = HelpShow("brancode", Me.Name, brancode.Text, "brancode", "")
+            Dim xstring As String = HelpShow("brancode", Me.Name, brancode.Text, "brancode", "")
             If Len(Trim(xstring)) > 0 Then brancode.Text = xstring : InitReco()
         End If
     End Sub
@@ -164,8 +163,6 @@ Partial Public Class OEUpdtSLS
             Dim xitemcode As Double
             Dim xdcno As String
             Dim xqty As Double
-            Dim xdiscamnt, xsamnt, xamount As Double
-            Dim iserialno As Double
 
 
             sunitcode.Text = sunitdesc.SelectedValue
@@ -175,9 +172,8 @@ Partial Public Class OEUpdtSLS
             sDCNumbers = ""
             sSelectedSUnit = Trim(sunitcode.Text)
             Dim EditForm As OEFindDCs = New OEFindDCs
-            EditForm.ShowDialog() : EditForm.Dispose() : EditForm = Nothing
+            EditForm.ShowDialog() : EditForm.Dispose()
 
-            mstring = ""
             Dim sDCType As String = "DC"
             mstring = sDCNumbers
             If Len(Trim(mstring)) > 0 Then
@@ -273,11 +269,9 @@ Partial Public Class OEUpdtSLS
                 For n = 0 To dsTable.Rows.Count - 1
                     If IsDBNull(dsTable.Rows(n).Item("itemcode")) = False Then
                         xdcno = Trim(dsTable.Rows(n).Item("vochno"))
-                        xamount = 0 : xdiscamnt = 0 : xsamnt = 0 : iserialno = 0
                         xitemcode = Val(dsTable.Rows(n).Item("itemcode"))
                         xqty = IIf(IsDBNull(dsTable.Rows(n).Item("qty")) = True, 0, dsTable.Rows(n).Item("qty"))
 
-                        sQuery = ""
                         ' Signed quantity already invoiced or returned against this DC number and
                         ' item, across SLS and SRT.
                         sQuery = "select sum(isnull(b.qty,0)*isnull(b.drcrsign,0)) as qty from ictran" & sYearTag & " b "

@@ -83,7 +83,6 @@ Partial Public Class OEUpdtSLS
         ' Sorting by tranno keeps the item lines in entry order.
         mQuery = mQuery & "order by b.tranno"
 
-        RptTable = New DataTable("RptTable")
         RptTable = getdata(dsnCompType, dsnCompStr, mQuery)
         If RptTable.Rows.Count <= 0 Then
             ' The cursor is reset before the early exit, otherwise it stays as AppStarting.
