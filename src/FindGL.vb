@@ -15,7 +15,7 @@ Public Class FindGL
         Select Case keyCode
             Case Keys.Enter
                 'Move to the next control
-                Select Case Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper()
+                Select Case Me.ActiveControl.GetType.Name.Trim.ToUpper()
                     Case "TextBox".ToUpper()
                         System.Windows.Forms.SendKeys.Send("{tab}")
                         Return True
@@ -151,8 +151,7 @@ Public Class FindGL
         If FindGrid.Rows.Count > 0 AndAlso e.RowIndex >= 0 Then
             With FindGrid
                 sFindVochType = vochtype.Text
-                ' Cells(0) is VoucherNo only while it stays the first column of the select list.
-                sFindVochNo = .Rows(e.RowIndex).Cells(0).Value
+                sFindVochNo = .Rows(e.RowIndex).Cells("VoucherNo").Value
                 sHelpSele = True
                 sHelpText = sFindVochNo
             End With
@@ -167,7 +166,7 @@ Public Class FindGL
         If FindGrid.SelectedRows.Count > 0 AndAlso FindGrid.SelectedRows(0).Index <> FindGrid.Rows.Count - 1 Then
             With FindGrid
                 sFindVochType = vochtype.Text
-                sFindVochNo = .SelectedRows(0).Cells(0).Value
+                sFindVochNo = .SelectedRows(0).Cells("VoucherNo").Value
                 sHelpSele = True
                 sHelpText = sFindVochNo
             End With

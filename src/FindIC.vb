@@ -19,7 +19,7 @@ Public Class FindIC
                 '(KeyCode)	=	13
                 '(Shift)	=	0
 
-                Dim xname As String = ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim xname As String = ActiveControl.GetType().Name.Trim().ToUpper()
                 If xname = "TextBox".ToUpper() Then
                     SendKeys.Send("{tab}")
                     Return True
@@ -144,15 +144,14 @@ Public Class FindIC
     End Sub
 
     ''' <summary>
-    ''' Cells(0) is VoucherNo, the first column of the select, so it must stay first. A header
-    ''' double-click has row -1 and closes the form without setting sHelpSele.
+    ''' A header double-click has row -1 and closes the form without setting sHelpSele.
     ''' </summary>
     Private Sub FindGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles FindGrid.CellDoubleClick
         If FindGrid.Rows.Count > 0 Then
             If Not e.RowIndex < 0 Then
                 With FindGrid
                     sFindVochType = vochtype.Text
-                    sFindVochNo = .Rows(e.RowIndex).Cells(0).Value
+                    sFindVochNo = .Rows(e.RowIndex).Cells("VoucherNo").Value
                     sHelpSele = True
                     sHelpText = sFindVochNo
                 End With

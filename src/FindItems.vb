@@ -15,7 +15,7 @@ Public Class FindItems
             ' other control, such as the grid or a button, is handled as usual.
             Case Is = Keys.Enter
                 ' Get the current control
-                Dim sTypeName As String = Me.ActiveControl.GetType().Name.Trim().ToString().ToUpper()
+                Dim sTypeName As String = Me.ActiveControl.GetType().Name.Trim().ToUpper()
                 If sTypeName = "TextBox".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True

@@ -21,7 +21,7 @@ Public Class FindUnInvoiced
                 ' Enter in a TextBox, ComboBox or DateTimePicker moves to the next control
                 ' instead. Buttons and the grid still get a normal Enter. The match is on the
                 ' exact type name, so a derived control type falls through.
-                Select Case Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Select Case Me.ActiveControl.GetType.Name.Trim.ToUpper
                     Case "TextBox".ToUpper
                         SendKeys.Send("{tab}")
                         Return True
@@ -209,9 +209,7 @@ Public Class FindUnInvoiced
             If Not e.RowIndex < 0 Then
                 With FindGrid
                     sFindVochType = vochtype.Text
-                    ' Cells(0) is VoucherNo only because it is the first column in the select
-                    ' list. Reordering the select changes what is handed back.
-                    sFindVochNo = .Rows(e.RowIndex).Cells(0).Value
+                    sFindVochNo = .Rows(e.RowIndex).Cells("VoucherNo").Value
                     sHelpSele = True
                     sHelpText = sFindVochNo
                 End With

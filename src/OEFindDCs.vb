@@ -16,7 +16,7 @@ Public Class OEFindDCs
             Case Keys.Enter
                 ' Matching is on the exact runtime type name, so a control derived from TextBox
                 ' under another class name gets the default Enter handling.
-                Dim sTypeName = Me.ActiveControl.GetType().Name.Trim.ToString.ToUpper
+                Dim sTypeName = Me.ActiveControl.GetType().Name.Trim.ToUpper
                 If sTypeName = "TextBox".ToUpper Then
                     ' Enter moves focus like Tab and is swallowed, so it never reaches the Proceed
                     ' button or the grid from these controls.

@@ -22,7 +22,7 @@ Partial Public Class OEUpdtSLS
         Select Case key
             Case Keys.Enter
                 ' Both sides are upper-cased, so "Checkbox" still matches the CheckBox type name.
-                Select Case Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Select Case Me.ActiveControl.GetType.Name.Trim.ToUpper
                     ' For these control types, Enter becomes Tab and the key is consumed, so focus
                     ' moves to the next field.
                     Case "NumericUpDown".ToUpper
@@ -77,7 +77,7 @@ Partial Public Class OEUpdtSLS
         vochtype.Text = sFormpara
         ' The date passes through sDTDefaultFMT and back, so mCurrDate keeps only what that format
         ' holds, and CDate must be able to parse that format.
-        mCurrDate = CDate(Format(Date.Now(), sDTDefaultFMT).ToString)
+        mCurrDate = CDate(Format(Date.Now(), sDTDefaultFMT))
 
         Me.KeyPreview = True
         ' The branch switch is offered only when the user has more than one branch.

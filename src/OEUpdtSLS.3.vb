@@ -49,7 +49,7 @@ Partial Public Class OEUpdtSLS
             If CurRec <= 0 Then
                 If AddMode = VariantType.Null Then
                     vochno.Text = "**NEW**"
-                    vochdate.Value = Format(mCurrDate, sDTDefaultFMT).ToString
+                    vochdate.Value = Format(mCurrDate, sDTDefaultFMT)
                     ' A new document takes the sales unit currently selected in the combo, and its
                     ' prefix is looked up from that unit.
                     sunitcode.Text = sunitdesc.SelectedValue
@@ -75,7 +75,7 @@ Partial Public Class OEUpdtSLS
 
                         If IsDBNull(mRefDS.Rows(0)("vochdate")) Then
                         Else
-                            vochdate.Value = Format(mRefDS.Rows(0)("vochdate"), sDTDefaultFMT).ToString
+                            vochdate.Value = Format(mRefDS.Rows(0)("vochdate"), sDTDefaultFMT)
                         End If
 
                         If IsDBNull(mRefDS.Rows(0)("corrcode")) Then

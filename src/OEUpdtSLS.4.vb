@@ -99,7 +99,7 @@ InsertUpdt:
         'Updation Portion
         If Len(Trim(mErrMessage)) <= 0 Then
             mQuery = "Update glmast" & sYearTag & " Set "
-            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, "yyyy/MM/dd").ToString & "',"
+            mQuery = mQuery & "vochdate='" & Format(vochdate.Value, "yyyy/MM/dd") & "',"
             mQuery = mQuery & "sunitcode=" & Val(sunitcode.Text) & ","
             mQuery = mQuery & "sunitdesc='" & SqlQuote(Trim(sunitdesc.Text)) & "',"
             mQuery = mQuery & "sunitprefix='" & SqlQuote(sunitprefix.Text) & "',"
@@ -163,7 +163,7 @@ InsertUpdt:
 
                 SQL = SQL & mtranno & ","
 
-                SQL = SQL & "'" & Format(vochdate.Value, "yyyy/MM/dd").ToString & "',"
+                SQL = SQL & "'" & Format(vochdate.Value, "yyyy/MM/dd") & "',"
                 If IsDBNull(DataGridView1.Rows.Item(mRowCnt).Cells("itemcode").Value) Then
                     SQL = SQL & "0,"
                 Else

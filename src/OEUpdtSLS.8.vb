@@ -213,7 +213,7 @@ Partial Public Class OEUpdtSLS
                     End If
                     If IsDBNull(dsTable.Rows(0)("vochdate")) = True Then
                     Else
-                        vochdate.Value = CDate(Format(dsTable.Rows(0)("vochdate"), sDTDefaultFMT).ToString)
+                        vochdate.Value = CDate(Format(dsTable.Rows(0)("vochdate"), sDTDefaultFMT))
                     End If
                     If IsDBNull(dsTable.Rows(0)("corrcode")) = True Then
                         corrcode.Text = ""
