@@ -30,7 +30,6 @@ Partial Public Class OEUpdtSLS
             tdiscamnt.Text = 0
             nnetamnt.Text = 0
             cartamnt.Text = 0
-            cartamnt.Text = 0
             remarks.Text = ""
             invdiscp.Text = 0
             invdisca.Text = 0
@@ -198,20 +197,13 @@ Partial Public Class OEUpdtSLS
         itemcode.Visible = AddMode >= 1
         GridStock.Visible = AddMode >= 1
         remarks.ReadOnly = AddMode < 1
-        itemdesc.Visible = AddMode >= 1
-        itemcode.Visible = AddMode >= 1
         txtpkngunit.Visible = AddMode >= 1
         txtpacksize.Visible = AddMode >= 1
         txtwtpunit.Visible = AddMode >= 1
         pkngunit.Visible = AddMode >= 1
         packsize.Visible = AddMode >= 1
         cartamnt.ReadOnly = AddMode < 1
-        txtpacksize.Visible = AddMode >= 1
-        txtwtpunit.Visible = AddMode >= 1
-        txtpkngunit.Visible = AddMode >= 1
-        packsize.Visible = AddMode >= 1
         measunit.Visible = AddMode >= 1
-        pkngunit.Visible = AddMode >= 1
         DataGridView1.ReadOnly = AddMode < 1
         BAdd1.Enabled = AddMode >= 1
         BDel1.Enabled = AddMode >= 1

@@ -46,10 +46,6 @@ Partial Public Class OEUpdtSLS
             vochdate.Focus()
             Exit Sub
         End If
-        If MisErrors > 0 Then
-            vochdate.Focus()
-            Exit Sub
-        End If
         '-------------Check For Posting Date---------------
         Dim mPostCheckDate, mCheckPostDate As String
         txtMessage.Text = ""
