@@ -1,8 +1,6 @@
 Imports System.Windows.Forms
 Public Class FindGL
-    Dim misErrors As VariantType
     Dim mFindQuery As String
-    Dim mErrMessage As String
     Dim dtFindHelpData As DataTable
 
     Dim mTopFindNumbers As String = stopfindnumbers

@@ -1,7 +1,5 @@
 Public Class FindIC
-    Dim misErrors As VariantType
     Dim mFindQuery As String
-    Dim mErrMessage As String
     Dim dtFindHelpData As DataTable
     Dim mTopFindNumbers As String = stopfindnumbers
     Dim mTopFindSw As Integer = 0

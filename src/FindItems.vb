@@ -1,8 +1,6 @@
 Imports System.Data.SqlClient
 Public Class FindItems
-    Dim misErrors As VariantType
     Dim mFindQuery As String
-    Dim mErrMessage As String
     Dim dtFindHelpData As DataTable
     Dim sFindItemCode As String = ""
 

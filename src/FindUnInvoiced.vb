@@ -1,9 +1,6 @@
 Public Class FindUnInvoiced
-    Dim misErrors As VariantType
     Dim mFindQuery As String
-    Dim mErrMessage As String
     Dim dtFindHelpData As DataTable
-    Dim mTopFindSw As Integer = 0
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.

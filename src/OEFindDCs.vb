@@ -3,11 +3,8 @@
 ''' numbers build up in SelectedDCs, and Proceed hands them to the caller through sDCNumbers.
 ''' </summary>
 Public Class OEFindDCs
-    Dim misErrors As VariantType
     Private mFindQuery As String
-    Private mErrMessage As String
     Dim dtFindHelpData As DataTable
-    Dim mTopFindSw As Integer = 0
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' The key is read from WParam, not keyData, so it has no modifier flags and Shift+Enter or
         ' Ctrl+Enter also match Keys.Enter.

@@ -73,7 +73,7 @@ Partial Public Class OEUpdtSLS
         AlowEdt = (Mid(sAccess, 2, 1) = "1")
         AlowDel = (Mid(sAccess, 3, 1) = "1")
         AlowPrnt = (Mid(sAccess, 4, 1) = "1")
-        ActiInit = VariantType.Empty : CurRec = VariantType.Empty : AddMode = VariantType.Empty
+        CurRec = VariantType.Empty : AddMode = VariantType.Empty
         vochtype.Text = sFormpara
         ' The date passes through sDTDefaultFMT and back, so mCurrDate keeps only what that format
         ' holds, and CDate must be able to parse that format.

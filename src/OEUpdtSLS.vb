@@ -74,22 +74,15 @@ Partial Public Class OEUpdtSLS
     ''' These fields are private to the form instance and keep their values between handler calls
     ''' for as long as the form is open.
     ''' </summary>
-    Dim ActiInit As VariantType
     Dim CurRec, AddMode, misErrors As VariantType
     ''' <summary>
     ''' Strings start as Nothing, not as an empty string, until they are first assigned.
     ''' </summary>
     Dim mQuery As String
-    Dim MaxCode, CurrCode As VariantType
     ''' <summary>
     ''' This starts at 0 until it is assigned.
     ''' </summary>
     Dim mtranno As Integer
-    ''' <summary>
-    ''' This is Nothing until it is assigned, so code must check for that before reading rows.
-    ''' </summary>
-    Dim dtFindHelpData As DataTable
-    Dim mFindQuery, mFindCond As String
     Dim mErrMessage As String
     ''' <summary>
     ''' Until it is assigned, this holds Date.MinValue.
@@ -99,11 +92,6 @@ Partial Public Class OEUpdtSLS
     ''' All four start as False, so nothing is permitted until these are set.
     ''' </summary>
     Dim AlowAdd, AlowEdt, AlowDel, AlowPrnt As Boolean
-    ''' <summary>
-    ''' One table is created per form instance when the form is built. Rows stay in it between uses
-    ''' unless they are cleared.
-    ''' </summary>
-    Dim dtTable As New DataTable("RptTable")
 
     ''' <summary>
     ''' The controls exist only after InitializeComponent returns. Any setup that touches them must
