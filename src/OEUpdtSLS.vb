@@ -5,18 +5,11 @@ Partial Public Class OEUpdtSLS
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally makes sure the base form is disposed even if disposing the component
-        ' container throws. Otherwise the window handle and the controls would be left undisposed.
         Try
-            ' When disposing is False the call comes from the finalizer, so managed objects must
-            ' not be touched. The container can also be Nothing when the form holds no non-visual
-            ' components.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
         Finally
-            ' This must always run last, after the form's own components, because it releases the
-            ' window handle and the child controls.
             MyBase.Dispose(disposing)
         End Try
     End Sub
@@ -70,33 +63,13 @@ Partial Public Class OEUpdtSLS
     Friend WithEvents cmdCommDup As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
 
-    ''' <summary>
-    ''' These fields are private to the form instance and keep their values between handler calls
-    ''' for as long as the form is open.
-    ''' </summary>
     Dim CurRec, AddMode, misErrors As VariantType
-    ''' <summary>
-    ''' Strings start as Nothing, not as an empty string, until they are first assigned.
-    ''' </summary>
     Dim mQuery As String
-    ''' <summary>
-    ''' This starts at 0 until it is assigned.
-    ''' </summary>
     Dim mtranno As Integer
     Dim mErrMessage As String
-    ''' <summary>
-    ''' Until it is assigned, this holds Date.MinValue.
-    ''' </summary>
     Dim mCurrDate As Date
-    ''' <summary>
-    ''' All four start as False, so nothing is permitted until these are set.
-    ''' </summary>
     Dim AlowAdd, AlowEdt, AlowDel, AlowPrnt As Boolean
 
-    ''' <summary>
-    ''' The controls exist only after InitializeComponent returns. Any setup that touches them must
-    ''' go after this call.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
