@@ -45,12 +45,6 @@ Partial Public Class OEUpdtSLS
         On Error GoTo 0
     End Sub
 
-    Private Sub cartamnt_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cartamnt.TextChanged
-        ' Totals are only recalculated while adding or editing. This keeps loading a record from
-        ' triggering recalculation.
-        If AddMode >= 1 Then RefrTotal()
-    End Sub
-
     Private Sub sperdesc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sperdesc.SelectedIndexChanged
         If AddMode >= 1 Then
             spercode.Text = sperdesc.SelectedValue
