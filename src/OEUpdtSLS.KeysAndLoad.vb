@@ -109,8 +109,7 @@ Partial Public Class OEUpdtSLS
     End Sub
 
     Private Sub BindSalePersons()
-        Dim SPTable As New DataTable
-        SPTable = GetSalePersons()
+        Dim SPTable As DataTable = GetSalePersons()
         sperdesc.DisplayMember = "acctdesc"
         sperdesc.ValueMember = "acctcode"
         sperdesc.DataSource = SPTable.DefaultView
@@ -122,8 +121,7 @@ Partial Public Class OEUpdtSLS
     End Sub
 
     Private Sub BindSalesUnits()
-        Dim SUTable As New DataTable
-        SUTable = GetSalesUnits()
+        Dim SUTable As DataTable = GetSalesUnits()
         sunitdesc.DisplayMember = "sunitdesc"
         sunitdesc.ValueMember = "sunitcode"
         sunitdesc.DataSource = SUTable.DefaultView
